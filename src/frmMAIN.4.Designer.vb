@@ -1,0 +1,4 @@
+Partial Class frmMAIN
+    Inherits System.Windows.Forms.Form
+
+End Class
