@@ -182,7 +182,7 @@ Partial Public Class frmMAIN
 		cmPopUp.Show(ugTitles, New Point(MousePosition.X - 40 - Left, 0))
 	End Sub
 
-	Private Sub menurensaTia_Click(sender As Object, e As System.EventArgs) Handles menurensaTia.Click
+	Private Sub menuiCroons_Click(sender As Object, e As System.EventArgs) Handles menuiCroons.Click
 		' The page opens through the shell in the default browser.
 		System.Diagnostics.Process.Start("http://www.rensaTia.com")
 	End Sub

@@ -197,7 +197,7 @@ Partial Public Class frmMAIN
             menuSearchFilter.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
             menuStopSearch.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
             menuTools.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
-            menurensaTia.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
+            menuiCroons.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
         Else
             menuOpenFolder.DisplayStyle = ToolStripItemDisplayStyle.Image
             menuViewGrid.DisplayStyle = ToolStripItemDisplayStyle.Image
@@ -206,7 +206,7 @@ Partial Public Class frmMAIN
             menuSearchFilter.DisplayStyle = ToolStripItemDisplayStyle.Image
             menuStopSearch.DisplayStyle = ToolStripItemDisplayStyle.Image
             menuTools.DisplayStyle = ToolStripItemDisplayStyle.Image
-            menurensaTia.DisplayStyle = ToolStripItemDisplayStyle.Image
+            menuiCroons.DisplayStyle = ToolStripItemDisplayStyle.Image
         End If
 
     End Sub

@@ -48,6 +48,8 @@ Friend Module modMain
     Friend ZipPath As String = Application.StartupPath & "\TempZip"
     Friend PlayPath As String = Application.StartupPath & "\TempPlay"
     Friend ListXMLPath As String = Application.StartupPath & "\ListXML.xml"
+    ' The old version's config file beside the program: one Name=Value line a setting.
+    Friend ConfigPath As String = Application.StartupPath & "\Config.cfg"
 
     Friend sTRM As String = ""
     Friend S As String
@@ -238,6 +240,26 @@ Friend Module modMain
         If DI.GetFiles.GetLength(0) > 0 Then
             Try : Kill(UnZipPath & "\*.*") : Catch ex As Exception : End Try
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads the old version's config file into My.Settings, one Name=Value line a setting, and
+    ''' renames it so that it is read only once. A line that names no setting, or whose value
+    ''' doesn't fit the setting's type, is skipped.
+    ''' </summary>
+    Friend Sub LoadOldConfigAndDeleteFile()
+        For Each sLine As String In File.ReadAllLines(ConfigPath)
+            Dim iEq As Integer = InStr(sLine, "=")
+            Try
+                Dim sName As String = Trim(Mid(sLine, 1, iEq - 1))
+                My.Settings(sName) = Convert.ChangeType(Trim(Mid(sLine, iEq + 1)), My.Settings.Properties(sName).PropertyType)
+            Catch ex As Exception
+            End Try
+        Next
+        My.Settings.Save()
+
+        File.Delete(ConfigPath & ".old")
+        Rename(ConfigPath, ConfigPath & ".old")
     End Sub
 
 End Module
