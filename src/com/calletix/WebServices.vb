@@ -81,7 +81,7 @@ Namespace com.calletix
             ' Goes through the shadowing Url setter, but MyBase.Url is still Nothing here, so
             ' IsLocalFileSystemWebService returns False inside the setter and the credential rule
             ' cannot fire; the address is simply stored.
-            Me.Url = My.MySettings.Default.KJ_File_Manager_com_galriro_www_WebServices
+            Me.Url = My.MySettings.Default.KJ_File_Manager_com_privitrasystems_www_WebServices
             ' Uses the address just stored. A settings value that is not an absolute URI makes the
             ' Uri constructor inside the check throw, so construction fails.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
