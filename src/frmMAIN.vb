@@ -175,7 +175,9 @@ Partial Public Class frmMAIN
 
         My.Settings.Save()
 
-        Application.Exit()
+        ' Application.Exit closes the open forms again, with ApplicationExitCall as the reason; Mono
+        ' raises this handler for that close too, so only the first close calls it.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
 
     End Sub
     ''' <summary>
