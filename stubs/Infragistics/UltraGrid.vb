@@ -19,8 +19,8 @@ Namespace Infragistics.Win.UltraWinGrid
 
     ''' <summary>
     ''' Shows the rows of a DataTable or DataView. The grid keeps its own rows in display order; a
-    ''' change of a row's values leaves it in its place until the next sort change or bind. Rows the
-    ''' data source adds or drops are added (in sort order) or dropped.
+    ''' change of a row's values leaves it in its place until the next sort change or bind. Rows
+    ''' added to the data source are put in sort order, deleted ones taken off.
     ''' </summary>
     Public Class UltraGrid
         Inherits Control
@@ -119,9 +119,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 Case ListChangedType.ItemAdded
                     AddRow(_list(e.NewIndex).Row)
                 Case ListChangedType.ItemDeleted
-                    ' A row left the data: it was deleted, or no longer passes the view's filter.
-                    Dim inList As New HashSet(Of DataRow)(_list.Cast(Of DataRowView).Select(Function(v) v.Row))
-                    For Each row In Rows.Items.Where(Function(r) Not inList.Contains(r.DataRow)).ToList()
+                    ' A data row was deleted. (A row whose values no longer pass the view's filter
+                    ' stays until the next bind, like any row whose values change.)
+                    For Each row In Rows.Items.Where(Function(r) r.DataRow.RowState = DataRowState.Deleted OrElse r.DataRow.RowState = DataRowState.Detached).ToList()
                         RemoveRow(row)
                     Next
                 Case ListChangedType.Reset
@@ -133,6 +133,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ''' <summary>Puts a row the data source added after the rows that sort before it or with it.</summary>
         Private Sub AddRow(dataRow As DataRow)
+            ' A row that left the view's filter and passes it again is shown already.
             If Rows.Items.Any(Function(r) r.DataRow Is dataRow) Then Exit Sub
             Dim row As New UltraGridRow(Me, dataRow)
             Dim sorted = SortKeys()
@@ -152,6 +153,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Friend Sub DeleteRow(row As UltraGridRow)
+            ' Not heard as a deletion from outside, which looks through every row.
             RemoveHandler _list.ListChanged, AddressOf ListChanged
             row.DataRow.Delete()
             AddHandler _list.ListChanged, AddressOf ListChanged
@@ -164,6 +166,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Renumber(index)
             If updating = 0 Then
                 Syncing = True
+                ' Mono's DataGridView keeps a selected row it drops, so it is unselected first.
+                View.SelectRow(View.RowCount - 1, False)
                 View.RowCount -= 1
                 Syncing = False
                 MirrorSelection(index)
@@ -357,8 +361,8 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ''' <summary>Makes the DataGridView's columns anew from the band's.</summary>
         Friend Sub BuildColumns()
+            ClearViewRows()
             Syncing = True
-            View.Rows.Clear()
             View.Columns.Clear()
             For Each column In DisplayLayout.Bands(0).Columns.Items
                 column.GridColumn = If(column.Style = ColumnStyle.CheckBox, New DataGridViewCheckBoxColumn, New DataGridViewTextBoxColumn)
@@ -378,10 +382,25 @@ Namespace Infragistics.Win.UltraWinGrid
             If band.Columns.Items.Any(Function(c) c.GridColumn Is Nothing) Then Exit Sub
             Syncing = True
             For Each column In band.Order
-                column.GridColumn.Width = Math.Max(column.GridColumn.MinimumWidth, column.Width)
-                column.GridColumn.Visible = Not column.Hidden
-                column.GridColumn.DisplayIndex = band.Order.IndexOf(column)
+                Dim shown = column.GridColumn, place = band.Order.IndexOf(column)
+                shown.Width = Math.Max(shown.MinimumWidth, column.Width)
+                shown.Visible = Not column.Hidden
+                shown.DisplayIndex = place
+                If shown.DisplayIndex <> place Then
+                    ' Mono's DataGridView puts columns of the same DisplayIndex in Index order:
+                    ' the column that kept this place goes past the end, and this one comes to it.
+                    View.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DisplayIndex = place).DisplayIndex = band.Order.Count
+                End If
             Next
+            Syncing = False
+        End Sub
+
+        ''' <summary>Empties the DataGridView, unselecting its rows first: Mono's keeps the selected
+        ''' rows it drops.</summary>
+        Private Sub ClearViewRows()
+            Syncing = True
+            View.ClearSelection()
+            View.Rows.Clear()
             Syncing = False
         End Sub
 
@@ -407,8 +426,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Sub RefreshView()
             If updating > 0 OrElse View.Columns.Count = 0 Then Exit Sub
             If View.RowCount <> Rows.Items.Count Then
+                ClearViewRows()
                 Syncing = True
-                View.Rows.Clear()
                 View.RowCount = Rows.Items.Count
                 Syncing = False
             End If
@@ -450,9 +469,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 ' Rows already made keep their height: make them anew.
                 View.RowTemplate.Height = rowHeight
                 If View.RowCount > 0 AndAlso updating = 0 Then
-                    Syncing = True
-                    View.Rows.Clear()
-                    Syncing = False
+                    ClearViewRows()
                     RefreshView()
                 End If
             End If
@@ -461,6 +478,12 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Shared Sub PaintStyle(style As DataGridViewCellStyle, look As Appearance)
             If Not look.BackColor.IsEmpty Then style.BackColor = look.BackColor
             If Not look.ForeColor.IsEmpty Then style.ForeColor = look.ForeColor
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            ' Mono's DataGridView fails to dispose of itself while rows are selected.
+            If disposing Then ClearViewRows()
+            MyBase.Dispose(disposing)
         End Sub
 
         Protected Overrides Sub OnFontChanged(e As EventArgs)

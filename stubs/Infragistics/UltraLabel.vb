@@ -30,7 +30,8 @@ Namespace Infragistics.Win.Misc
             End Set
         End Property
 
-        ''' <summary>Laid over Appearance while the mouse is over the label, if UseHotTracking is True.</summary>
+        ''' <summary>Its colours are laid over Appearance's while the mouse is over the label, if
+        ''' UseHotTracking is True.</summary>
         Public Property HotTrackAppearance As Appearance
             Get
                 Return _hotTrackAppearance
@@ -82,18 +83,10 @@ Namespace Infragistics.Win.Misc
         Private Sub ApplyLook()
             If _appearance Is Nothing OrElse _hotTrackAppearance Is Nothing Then Exit Sub
             Dim hot As Boolean = _hot AndAlso _useHotTracking = DefaultableBoolean.True
-            Dim looks As Appearance() = If(hot, {_appearance, _hotTrackAppearance}, {_appearance})
-            Dim back As Color = Color.Empty
-            Dim fore As Color = Color.Empty
-            Dim f As Font = If(_baseFont, Control.DefaultFont)
-            For Each look In looks
-                If Not look.BackColor.IsEmpty Then back = look.BackColor
-                If Not look.ForeColor.IsEmpty Then fore = look.ForeColor
-                f = look.FontData.Apply(f)
-            Next
-            BackColor = back
-            ForeColor = fore
-            MyBase.Font = f
+            BackColor = If(hot AndAlso Not _hotTrackAppearance.BackColor.IsEmpty, _hotTrackAppearance.BackColor, _appearance.BackColor)
+            ForeColor = If(hot AndAlso Not _hotTrackAppearance.ForeColor.IsEmpty, _hotTrackAppearance.ForeColor, _appearance.ForeColor)
+            Dim f As Font = _appearance.FontData.Apply(If(_baseFont, MyBase.Font))
+            If Not f.Equals(MyBase.Font) Then MyBase.Font = f
             TextAlign = _appearance.TextAlign()
             Invalidate()
         End Sub
