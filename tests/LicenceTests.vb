@@ -1,8 +1,6 @@
 ''' <summary>
 ''' The licence stand-in (stubs/LicenceServer), started on the port of the service address in the
-''' tests' config (tests/App.config) and killed at the end. Under the test host Mono's settings
-''' provider reads the config of System.dll (the test domain has no entry assembly), so the address
-''' is handed to My.Settings here; nothing runs unless the client then points at this machine.
+''' tests' config (tests/App.config) and killed at the end.
 ''' </summary>
 Public Class LicenceServerFixture
     Implements IDisposable
@@ -11,10 +9,7 @@ Public Class LicenceServerFixture
     Private ReadOnly Address As String
 
     Public Sub New()
-        Dim Section As System.Configuration.ClientSettingsSection = System.Configuration.ConfigurationManager.GetSection("applicationSettings/GARRONO.My.MySettings")
-        Address = Section.Settings.Get("KJ_File_Manager_com_privitrasystems_www_WebServices").Value.ValueXml.InnerText
-        Global.GARRONO.My.MySettings.Default("KJ_File_Manager_com_privitrasystems_www_WebServices") = Address
-        Assert.StartsWith("http://127.0.0.1:", New com.calletix.WebServices().Url)
+        Address = TestSupport.PointServiceAtStandIn()
     End Sub
 
     ''' <summary>
