@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Collects the settings for an append operation. OK copies the text, the End/Beginning choice and
 ''' the selected field name into the shared variables sAppendText, bAppendEnd and sAppendField, then
-''' disposes the form. Cancel sets Cancelled instead. Enter and Escape reach those same handlers
+''' closes the form. Cancel sets Cancelled instead. Enter and Escape reach those same handlers
 ''' through the form's key events.
 ''' </summary>
 Public Class frmAppend
@@ -18,12 +18,12 @@ Public Class frmAppend
         sAppendText = txtAppend.Text
         bAppendEnd = rbEnd.Checked
         sAppendField = ddlField.SelectedItem.ToString
-        Dispose()
+        Close()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Cancelled = True
-        Dispose()
+        Close()
     End Sub
 
     ''' <summary>

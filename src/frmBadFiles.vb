@@ -23,7 +23,7 @@ Public Class frmBadFiles
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
-        Dispose()
+        Close()
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
@@ -53,7 +53,7 @@ Public Class frmBadFiles
         End If
         sMoveBadFilesPath = FolderBrowserDialog1.SelectedPath
         bMoveBadFiles = True
-        Dispose()
+        Close()
     End Sub
 
 End Class

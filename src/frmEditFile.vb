@@ -15,12 +15,12 @@ Public Class frmEditFile
         sDiscID = txtDiscID.Text
         sArtist = txtArtist.Text
         sTitle = txtTitle.Text
-        Dispose()
+        Close()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Cancelled = True
-        Dispose()
+        Close()
     End Sub
 
     Private Sub frmEditFile_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

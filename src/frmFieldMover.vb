@@ -25,11 +25,11 @@ Public Class frmFieldMover
             FM_ddlMoveField = ddlMoveField.SelectedIndex
             FM_ddlAppendInsert = ddlAppendInsert.SelectedIndex
             FM_ddlDestinationField = ddlDestinationField.SelectedIndex
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

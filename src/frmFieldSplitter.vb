@@ -41,7 +41,7 @@ Public Class frmFieldSplitter
         CutContentsFrom = ddlCutContentsFrom.SelectedIndex
         AppendInsert = ddlAppendInsert.SelectedIndex
         DestinationField = ddlDestinationField.SelectedIndex
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub ddlAppendInsert_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddlAppendInsert.SelectedIndexChanged
@@ -60,10 +60,10 @@ Public Class frmFieldSplitter
     End Sub
 
     ''' <summary>
-    ''' Disposes without writing back, so the stored settings keep their earlier values.
+    ''' Closes without writing back, so the stored settings keep their earlier values.
     ''' </summary>
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 End Class

@@ -24,11 +24,11 @@ Public Class frmFolderNameExtract
         End If
 
         Cancelled = False
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Cancelled = True
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

@@ -4,7 +4,7 @@ Imports System.IO
 ''' Loads the saved import choices into the controls and lets the user pick a folder. On Import, it
 ''' checks in order for an empty path, a drive root judged by length, a folder that does not exist,
 ''' and, only when appending to a non-empty list, an overlap with modMain.dtFiles. Only then are the
-''' choices written back to settings. Both buttons set modMain.Cancelled and dispose the form, which
+''' choices written back to settings. Both buttons set modMain.Cancelled and close the form, which
 ''' is how the outcome is handed back.
 ''' </summary>
 Public Class frmImportTitles
@@ -96,7 +96,7 @@ Public Class frmImportTitles
                     lblScan.Visible = False
                     Exit Sub
                 End If
-                ' The form stays disabled on this path because it is disposed below.
+                ' The form stays disabled on this path because it is closed below.
                 Me.Cursor = Cursors.Default
             End If
         End If
@@ -111,12 +111,12 @@ Public Class frmImportTitles
         modMain.AppendToExisting = cbAppend.Checked
         My.Settings.Save()
         modMain.Cancelled = False
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         modMain.Cancelled = True
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 

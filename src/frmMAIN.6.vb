@@ -154,11 +154,13 @@ Partial Public Class frmMAIN
         Dim sNewPath2 As String
 
         Try
+            ' A name that stays the same is left alone: Mono's Rename refuses it as a file that
+            ' already exists.
             Select Case FileType
                 Case FileTypes.MP3G
                     ' An MP3+G song is a pair of files, so the mp3 is renamed first and the cdg
                     ' beside it second.
-                    FileSystem.Rename(sFilePath, sNewPath)
+                    If sNewPath <> sFilePath Then FileSystem.Rename(sFilePath, sNewPath)
 
                     S2 = sFilePath
                     ' The cdg path is made by overwriting the last three characters of the mp3
@@ -168,7 +170,7 @@ Partial Public Class frmMAIN
                     sNewPath2 = sNewPath
                     Mid(sNewPath2, Len(sNewPath2) - 2, 3) = "cdg"
 
-                    FileSystem.Rename(S2, sNewPath2)
+                    If sNewPath2 <> S2 Then FileSystem.Rename(S2, sNewPath2)
                 Case FileTypes.MP3GZIP
 
                     ' Zip archives go through RenameZipFile with the bare new name. A False result
@@ -176,7 +178,7 @@ Partial Public Class frmMAIN
                     If Not RenameZipFile(sFilePath, NewName) Then Return False
 
                 Case Else 'Other 
-                    FileSystem.Rename(sFilePath, sNewPath)
+                    If sNewPath <> sFilePath Then FileSystem.Rename(sFilePath, sNewPath)
             End Select
 
             ' Because sNewPath keeps the original extension, sFilePath points at the zip, the mp3

@@ -18,13 +18,13 @@ Public Class frmReplace
             iReplaceField = ddlField.SelectedIndex
             sReplaceText = txtReplace.Text
             sReplaceWith = txtReplaceWith.Text
-            Me.Dispose()
+            Me.Close()
         End If
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Cancelled = True
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub frmEditFile_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Shows the trim choices with "First" and "Artist" preselected, and on OK writes the direction,
 ''' count and field index into variables outside this class. Cancel only sets Cancelled. Both
-''' buttons dispose the form, so the caller reads those variables afterwards.
+''' buttons close the form, so the caller reads those variables afterwards.
 ''' </summary>
 Public Class frmTrim
     
@@ -33,7 +33,7 @@ Public Class frmTrim
         ' 0 is Artist, 1 Title and 2 DiscID, following the dropdown's item order.
         iTrimField = ddlField.SelectedIndex
 
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -41,7 +41,7 @@ Public Class frmTrim
 
         Cancelled = True
 
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
