@@ -401,6 +401,7 @@ Partial Public Class frmMAIN
 			' never shows a name the file on disk does not have.
 			If RenameCurrentFile(NewName) Then
 				SaveRowValues(0, True)
+				If My.Settings.AutoWriteMP3IDTags And (FileType = FileTypes.MP3 Or FileType = FileTypes.MP3G) Then WriteMP3IDTag(sFilePath)
 			Else
 				MsgBox("There was a problem renaming the file.  Check the file and try again.", MsgBoxStyle.Critical, Title:="File Access Problem")
 			End If

@@ -939,6 +939,7 @@ FolderPrompt:
                         FPTs.SwapTD, FPTs.Trim
                         If RenameCurrentFile(AssembleFileName(TitleFormat, sArtist, sTitle, sDiscID)) = True Then
                             SaveRowValues(0, True)
+                            If My.Settings.AutoWriteMP3IDTags And (FileType = FileTypes.MP3 Or FileType = FileTypes.MP3G) Then WriteMP3IDTag(sFilePath)
                         Else
                             AddBadFile(sError, sOFilePath)
                         End If
