@@ -240,9 +240,12 @@ Public Class FieldToolTests
         ' The DiscID is upper-cased.
         Pick("SC1-04 - Abba - At Wembley")
         Run(Main.cmSplit, Splitting(Title, 0, Space, Left, Right, 1, DiscID))
+        ' From the right by count too the Nth character stays; the part replaces the destination (0).
+        Pick("SC1-02 - Abba KL - GH-IJ")
+        Run(Main.cmSplit, Splitting(Title, 1, Character, Right, Right, 0, Artist))
 
-        Assert.Equal({"ABSC1-03 - Abba - CDEF.kar", "SC1-01 - AB Abba - CD-EF.kar", "SC1-02 - Abba KL - GH-IJ.kar", "SC1-04WEMBLEY - Abba - At.kar", "SC1-05 - Abba - Sos.kar"}, Files())
-        Assert.Equal(5, TestSupport.Shown.Where(Function(S) S = "Field Splitter").Count())
+        Assert.Equal({"ABSC1-03 - Abba - CDEF.kar", "SC1-01 - AB Abba - CD-EF.kar", "SC1-02 - J - GH-I.kar", "SC1-04WEMBLEY - Abba - At.kar", "SC1-05 - Abba - Sos.kar"}, Files())
+        Assert.Equal(6, TestSupport.Shown.Where(Function(S) S = "Field Splitter").Count())
     End Sub
 
     ''' <summary>The Field Mover's answer: source, destination and mode by index, then OK.</summary>
