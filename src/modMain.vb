@@ -102,7 +102,7 @@ Friend Module modMain
 
     Friend sMoveBadFilesPath As String
 
-    Friend LastCommand As FPTs = FPTs.None
+    Friend LastCommand As FPTs = FPTs.AppendText
     Friend iFolderExtractFolder As Integer
     Friend sFolderExtractField As String
 

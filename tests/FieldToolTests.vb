@@ -411,10 +411,12 @@ Public Class FieldToolTests
     End Sub
 
     <Fact>
-    Public Sub TheGridKeys_SSwaps_F4RepeatsTheLastCommandOrSaysThereIsNone_AndDeleteDeletes()
+    Public Sub TheGridKeys_SSwaps_F4RepeatsTheLastCommand_AppendAtFirst_AndDeleteDeletes()
         Import("SC1-01 - Waterloo - Abba.kar", "SC1-02 - Sos - Abba.kar", "SC1-03 - Abba - Fernando.kar")
 
-        TestSupport.Answer(TestSupport.Pressing("OK"))
+        ' Before any command, F4 repeats the program's first LastCommand, Append.
+        Pick("SC1-01 - Waterloo - Abba")
+        TestSupport.Answer(TestSupport.Pressing("Cancel"))
         Press(Keys.F4)
         Pick("SC1-01 - Waterloo - Abba")
         Press(Keys.S)
@@ -433,7 +435,7 @@ Public Class FieldToolTests
 
         Assert.Equal({"SC1-02 - Abba - Sos.kar", "SC1-03 - Abba - Chiquitita.kar"}, Files())
         Assert.Equal(2, Main.ugTitles.Rows.Count)
-        Assert.Equal({"Open Folder / Auto-Correct", "Error: No previous command to repeat", "Edit File", "Edit File",
+        Assert.Equal({"Open Folder / Auto-Correct", "Append Text", "Edit File", "Edit File",
                       "Confirm: Are you sure you want to DELETE the selected file(s)?", "Confirm: Are you sure you want to DELETE the selected file(s)?"}, TestSupport.Shown)
     End Sub
 

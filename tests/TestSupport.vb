@@ -33,7 +33,7 @@ Friend Module TestSupport
         modWebServices.Licensed = False
         modMain.dtFiles.Clear()
         modMain.Cancelled = False
-        modMain.LastCommand = FPTs.None
+        modMain.LastCommand = FPTs.AppendText
         GARRONO.My.MySettings.Default.Reset()
         PointServiceAtStandIn()
         Environment.SetEnvironmentVariable("PATH", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/bin")) & ":" & Environment.GetEnvironmentVariable("PATH"))
