@@ -156,4 +156,57 @@ Public Class ListTests
         TestSupport.CloseMain()
     End Sub
 
+    <Fact>
+    Public Sub DuplicateFinder_F3ShowsOnlyTheDuplicateRows_StopSearchShowsEveryRowAgain()
+        Dim Main As frmMAIN = OpenWith({"SC01", "ABBA", "Waterloo"}, {"PH01", "Cher", "Believe"}, {"SC02", "ABBA", "Waterloo"}, {"SC03", "Toto", "Africa"})
+        TestSupport.Answer(TestSupport.Pressing("OK"))
+        Press(ListView(Main), Keys.F3)
+        Assert.Equal({"Duplicate Finder"}, TestSupport.Shown)
+        Assert.Equal({"SC01", "SC02"}, Shown(Main, "DiscID"))
+        Assert.Equal("Total: 4, Visible: 2, Selected: 0", Totals(Main))
+        Assert.True(Main.menuStopSearch.Visible)
+
+        Main.menuStopSearch.PerformClick()
+        Assert.Equal("Total: 4, Visible: 4, Selected: 0", Totals(Main))
+        Assert.False(Main.menuStopSearch.Visible)
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateScan_ComparesEachRowWithTheRowsBesideIt_FirstMiddleAndLast_TheSecondKindAlsoByDiscMaker()
+        ' In Artist, Title, DiscID order: a pair at the top, a pair in the middle from two makers,
+        ' and a pair at the bottom, with single songs between.
+        Dim Main As frmMAIN = OpenWith({"PH04", "Enya", "Orinoco Flow"}, {"SC03", "Cher", "Believe"}, {"SC01", "ABBA", "Waterloo"},
+                                       {"PH01", "Blondie", "Call Me"}, {"PH02", "Cher", "Believe"}, {"SC04", "Dido", "Thank You"},
+                                       {"PH03", "Enya", "Orinoco Flow"}, {"SC02", "ABBA", "Waterloo"})
+        ' A search in force is dropped first, so the scan covers every row.
+        Main.txtSearch.Text = "waterloo"
+        Press(Main.txtSearch, Keys.Enter, 13)
+        TestSupport.Answer(TestSupport.Pressing("OK"))
+        Main.menuSearchFilter.PerformClick()
+        Assert.Equal({"SC01", "SC02", "PH02", "SC03", "PH03", "PH04"}, Shown(Main, "DiscID"))
+        Assert.Equal("", Main.txtSearch.Text)
+
+        TestSupport.Answer(Sub(F)
+                               DirectCast(F, frmSearchFilter).rbDDup.Checked = True
+                               TestSupport.Click(F, "OK")
+                           End Sub)
+        Main.menuSearchFilter.PerformClick()
+        Assert.Equal({"SC01", "SC02", "PH03", "PH04"}, Shown(Main, "DiscID"))
+        Assert.Equal("Total: 8, Visible: 4, Selected: 0", Totals(Main))
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateFinder_RefusesWhenNothingIsLoaded_CancelLeavesTheList()
+        Dim Main As frmMAIN = OpenWith()
+        ' OK is pressed once the answer is given: the message box it opens is answered in turn.
+        TestSupport.Answer(Sub(F) F.BeginInvoke(Sub() TestSupport.Click(F, "OK")), TestSupport.Pressing("OK"), TestSupport.Pressing("Cancel"))
+        Main.menuSearchFilter.PerformClick()
+        Assert.Equal({"Duplicate Finder", "Error: No files loaded.  Import files first.", "Duplicate Finder"}, TestSupport.Shown)
+        Assert.False(Main.menuStopSearch.Visible)
+        Assert.Equal("Total: 0, Visible: 0, Selected: 0", Totals(Main))
+        TestSupport.CloseMain()
+    End Sub
+
 End Class
