@@ -209,4 +209,237 @@ Public Class ListTests
         TestSupport.CloseMain()
     End Sub
 
+    ''' <summary>The middle of a column's header, or of a row, in the DataGridView.</summary>
+    Private Shared Function HeaderOf(ByVal Main As frmMAIN, ByVal Column As String) As Drawing.Point
+        Dim R As Drawing.Rectangle = ListView(Main).GetCellDisplayRectangle(ListView(Main).Columns(Column).Index, -1, False)
+        Return New Drawing.Point(R.X + R.Width \ 2, R.Y + R.Height \ 2)
+    End Function
+
+    Private Shared Function RowAt(ByVal Main As frmMAIN, ByVal Index As Integer) As Drawing.Point
+        Dim R As Drawing.Rectangle = ListView(Main).GetRowDisplayRectangle(Index, False)
+        Return New Drawing.Point(R.X + 40, R.Y + R.Height \ 2)
+    End Function
+
+    Private Shared Function SortedBy(ByVal Main As frmMAIN) As String()
+        Dim Sorted As SortedColumnsCollection = Main.ugTitles.DisplayLayout.Bands(0).SortedColumns
+        Return Enumerable.Range(0, Sorted.Count).Select(Function(I) Sorted(I).Key & If(Sorted(I).SortIndicator = SortIndicator.Descending, " desc", "")).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Sorting_AHeaderClickSortsByThatColumn_TheSortMenuSortsByTwoOrThreeColumns()
+        Dim Main As frmMAIN = OpenWith({"SC02", "Cher", "Believe"}, {"PH01", "ABBA", "Waterloo"}, {"SC01", "ABBA", "Waterloo"},
+                                       {"AA01", "ABBA", "Chiquitita"}, {"ZZ01", "Blondie", "Believe"})
+        ClickOn(ListView(Main), HeaderOf(Main, "DiscID"))
+        Assert.Equal({"DiscID"}, SortedBy(Main))
+        Assert.Equal({"AA01", "PH01", "SC01", "SC02", "ZZ01"}, Shown(Main, "DiscID"))
+        ClickOn(ListView(Main), HeaderOf(Main, "DiscID"))
+        Assert.Equal({"ZZ01", "SC02", "SC01", "PH01", "AA01"}, Shown(Main, "DiscID"))
+
+        ' Rows alike in the sorted columns keep their order: SC01 stays before PH01 until DiscID sorts too.
+        Main.cmSortAT.PerformClick()
+        Assert.Equal({"Artist", "Title"}, SortedBy(Main))
+        Assert.Equal({"AA01", "SC01", "PH01", "ZZ01", "SC02"}, Shown(Main, "DiscID"))
+        Main.cmSortATD.PerformClick()
+        Assert.Equal({"Artist", "Title", "DiscID"}, SortedBy(Main))
+        Assert.Equal({"AA01", "PH01", "SC01", "ZZ01", "SC02"}, Shown(Main, "DiscID"))
+        Main.cmSortD.PerformClick()
+        Assert.Equal({"DiscID"}, SortedBy(Main))
+        Assert.Equal({"AA01", "PH01", "SC01", "SC02", "ZZ01"}, Shown(Main, "DiscID"))
+        Main.cmSortTA.PerformClick()
+        Assert.Equal({"Title", "Artist"}, SortedBy(Main))
+        Assert.Equal({"ZZ01", "SC02", "AA01", "PH01", "SC01"}, Shown(Main, "DiscID"))
+        Main.cmSortTAD.PerformClick()
+        Assert.Equal({"Title", "Artist", "DiscID"}, SortedBy(Main))
+        Assert.Equal({"ZZ01", "SC02", "AA01", "PH01", "SC01"}, Shown(Main, "DiscID"))
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub View_EachColumnHidesAndShowsAgain_FiveFontSizes_DefaultGridSettingsPutTheGridBack()
+        Dim Main As frmMAIN = OpenWith({"SC01", "ABBA", "Waterloo"})
+        Dim Band As UltraGridBand = Main.ugTitles.DisplayLayout.Bands(0)
+        Dim Items As ToolStripMenuItem() = {Main.menuViewCP, Main.menuViewFileName, Main.menuViewDiscID, Main.menuViewArtist, Main.menuViewTitle,
+                                            Main.menuViewFileType, Main.menuViewTitleFormat, Main.menuViewSize, Main.menuViewFullPath}
+        For I As Integer = 0 To 8
+            Items(I).PerformClick()
+            Assert.True(Band.Columns(GridColumns(I)).Hidden, GridColumns(I))
+            Assert.False(ListView(Main).Columns(GridColumns(I)).Visible)
+            Items(I).PerformClick()
+            Assert.False(Band.Columns(GridColumns(I)).Hidden, GridColumns(I))
+            Assert.True(Items(I).Checked)
+        Next
+
+        Dim Sizes As ToolStripMenuItem() = {Main.menuFontSize12, Main.menuFontSize10, Main.menuFontSize8, Main.menuFontSize7, Main.menuFontSize6}
+        For Each Size As Integer In {12, 10, 8, 7, 6}
+            Dim Item As ToolStripMenuItem = Sizes.Single(Function(S) S.Text.StartsWith(Size.ToString))
+            Item.PerformClick()
+            Assert.Equal(Size, Main.ugTitles.DisplayLayout.Override.CellAppearance.FontData.SizeInPoints)
+            Assert.Equal(Size, Main.ugTitles.DisplayLayout.Override.HeaderAppearance.FontData.SizeInPoints)
+            Assert.Equal(Size + 1, Main.cmdArtistSearchOnly.Appearance.FontData.SizeInPoints)
+            Assert.Equal(Size * 1.5F, Main.txtSearch.Font.SizeInPoints)
+            Assert.Equal({Item}, Sizes.Where(Function(S) S.Checked))
+        Next
+
+        ListView(Main).Columns("Artist").Width = 321
+        ListView(Main).Columns("FullPath").DisplayIndex = 0
+        Main.menuViewTitle.PerformClick()
+        Main.menuKJMode.PerformClick()
+        Main.menuGridDefaultSettings.PerformClick()
+        Assert.Equal(200, Band.Columns("Artist").Width)
+        Assert.Equal(GridColumns, ColumnOrder(Main))
+        Assert.False(Band.Columns("Title").Hidden)
+        Assert.True(Main.menuViewTitle.Checked)
+        Assert.Equal(8, Main.ugTitles.DisplayLayout.Override.CellAppearance.FontData.SizeInPoints)
+        Assert.True(Main.menuFontSize8.Checked)
+        Assert.True(Main.menuEditMode.Checked)
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub Modes_EditModeSelectsAll_HostingModeKeepsTheActiveRowAndHasNoSelectAll()
+        Dim Main As frmMAIN = OpenWith({"SC01", "ABBA", "Waterloo"}, {"SC02", "Cher", "Believe"}, {"SC03", "Toto", "Africa"})
+        Assert.True(Main.menuEditMode.Checked)
+        Assert.Equal(SelectType.Extended, Main.ugTitles.DisplayLayout.Override.SelectTypeRow)
+        Main.cmSelectAll.PerformClick()
+        Assert.Equal("Total: 3, Visible: 3, Selected: 3", Totals(Main))
+
+        ' Rows selected by Select All alone: the first of them is the active row.
+        Main.menuKJMode.PerformClick()
+        Assert.Equal({"SC01"}, Enumerable.Range(0, Main.ugTitles.Selected.Rows.Count).Select(Function(I) CStr(Main.ugTitles.Selected.Rows(I).Cells("DiscID").Value)))
+        Assert.True(Main.menuKJMode.Checked)
+        Assert.False(Main.menuEditMode.Checked)
+        Assert.False(Main.cmSelectAll.Enabled)
+        Assert.Equal(SelectType.ExtendedAutoDrag, Main.ugTitles.DisplayLayout.Override.SelectTypeRow)
+        Assert.False(GARRONO.My.MySettings.Default.EditMode)
+
+        Main.menuEditMode.PerformClick()
+        Assert.True(Main.cmSelectAll.Enabled)
+        Assert.Equal(SelectType.Extended, Main.ugTitles.DisplayLayout.Override.SelectTypeRow)
+        ClickOn(ListView(Main), RowAt(Main, 2))
+        ' Ctrl can't ride on a key message here (Mono reads it from the keyboard): the form's
+        ' KeyDown, which KeyPreview gives it first, is raised as the key would raise it.
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, New Object() {New KeyEventArgs(Keys.Control Or Keys.A)})
+        Assert.Equal("Total: 3, Visible: 3, Selected: 3", Totals(Main))
+        Main.menuKJMode.PerformClick()
+        Assert.Equal("Total: 3, Visible: 3, Selected: 1", Totals(Main))
+        Assert.True(Main.ugTitles.Rows(2).Selected)
+        TestSupport.CloseMain()
+    End Sub
+
+    ''' <summary>The enabled items of the context menu, as the Tools button shows it.</summary>
+    Private Shared Function ToolsMenu(ByVal Main As frmMAIN) As String()
+        Main.menuTools.PerformClick()
+        Dim Enabled As String() = Main.cmPopUp.Items.OfType(Of ToolStripMenuItem).Where(Function(I) I.Enabled).Select(Function(I) I.Name).ToArray()
+        Main.cmPopUp.Close()
+        Return Enabled
+    End Function
+
+    <Fact>
+    Public Sub ContextMenu_FollowsTheRowsAndTheSelection_PlayAndEditForOneRow_SelectAllInEditMode()
+        Dim Main As frmMAIN = OpenWith()
+        Dim All As String() = Main.cmPopUp.Items.OfType(Of ToolStripMenuItem).Select(Function(I) I.Name).ToArray()
+        Assert.Empty(ToolsMenu(Main))
+        AddSong("SC01", "ABBA", "Waterloo")
+        AddSong("SC02", "Cher", "Believe")
+        Assert.Equal({"cmSelectAll"}, ToolsMenu(Main))
+        Main.ugTitles.Rows(0).Selected = True
+        Assert.Equal(All, ToolsMenu(Main))
+        Main.ugTitles.Rows(1).Selected = True
+        Assert.Equal(All.Except({"cmPlay", "cmEdit"}), ToolsMenu(Main))
+        Main.menuKJMode.PerformClick()
+        Assert.Equal(All.Except({"cmSelectAll"}), ToolsMenu(Main))
+        Main.ugTitles.Selected.Rows.Clear()
+        Assert.Empty(ToolsMenu(Main))
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub Layout_TheWindowAndTheColumnsAsLeftAtClose_ComeBackAtTheNextStart()
+        Dim Main As frmMAIN = OpenWith({"SC01", "ABBA", "Waterloo"}, {"PH01", "Cher", "Believe"})
+        Main.WindowState = FormWindowState.Normal
+        Main.SetBounds(40, 30, 600, 400)
+        ' A column's edge and a header dragged with the mouse.
+        ListView(Main).Columns("Artist").Width = 150
+        ListView(Main).Columns("Title").DisplayIndex = ListView(Main).Columns("FileName").DisplayIndex
+        Main.menuViewSize.PerformClick()
+        Main.menuFontSize10.PerformClick()
+        Main.cmSortTAD.PerformClick()
+        Dim Order As String() = ColumnOrder(Main)
+        TestSupport.CloseMain()
+
+        GARRONO.My.MySettings.Default.Reload()
+        Main = TestSupport.OpenMain()
+        ' Mono centres the window after the form's Load, where the place is put back, so only the
+        ' size comes back here; the place is in the saved settings.
+        Assert.Equal({40, 30}, {GARRONO.My.MySettings.Default.WindowLeft, GARRONO.My.MySettings.Default.WindowTop})
+        Assert.False(GARRONO.My.MySettings.Default.WindowMaximized)
+        Assert.Equal(FormWindowState.Normal, Main.WindowState)
+        Assert.Equal(New Drawing.Size(600, 400), Main.Size)
+        Assert.Equal(150, Main.ugTitles.DisplayLayout.Bands(0).Columns("Artist").Width)
+        Assert.Equal(Order, ColumnOrder(Main))
+        Assert.True(Main.ugTitles.DisplayLayout.Bands(0).Columns("Size").Hidden)
+        Assert.False(Main.menuViewSize.Checked)
+        Assert.Equal(10, Main.ugTitles.DisplayLayout.Override.CellAppearance.FontData.SizeInPoints)
+        Assert.True(Main.menuFontSize10.Checked)
+        Assert.Equal({"Title", "Artist", "DiscID"}, SortedBy(Main))
+        Assert.Equal({"PH01", "SC01"}, Shown(Main, "DiscID"))
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub Layout_AnOddFontSizeFallsBackTo8_ADescendingSortComesBack()
+        TestSupport.NewProgramState()
+        ' A size no menu item offers, as an old config file may give.
+        GARRONO.My.MySettings.Default.FontSize = 9
+        GARRONO.My.MySettings.Default.Save()
+        Dim Main As frmMAIN = TestSupport.OpenMain()
+        Assert.Equal(8, Main.ugTitles.DisplayLayout.Override.CellAppearance.FontData.SizeInPoints)
+        Assert.True(Main.menuFontSize8.Checked)
+        ClickOn(ListView(Main), HeaderOf(Main, "DiscID"))
+        ClickOn(ListView(Main), HeaderOf(Main, "DiscID"))
+        TestSupport.CloseMain()
+
+        Main = TestSupport.OpenMain()
+        Assert.Equal({"DiscID desc"}, SortedBy(Main))
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub TheList_IsSavedAtCloseAndLoadedAtStart_OnlyWhenLicensedAndAskedFor()
+        TestSupport.NewProgramState()
+        AddSong("SC01", "ABBA", "Waterloo")
+        AddSong("PH01", "Cher", "Believe")
+        ' Asked for in an earlier run (the start reads the saved settings anew).
+        GARRONO.My.MySettings.Default.AutoLoadAndSaveList = True
+        GARRONO.My.MySettings.Default.Save()
+        TestSupport.OpenMain()
+        TestSupport.CloseMain()
+        Assert.False(File.Exists(modMain.ListXMLPath))
+
+        ' Licensed: the stand-in licence server confirms no key, so the test sets the flag.
+        TestSupport.OpenMain()
+        modWebServices.Licensed = True
+        TestSupport.CloseMain()
+        Assert.True(File.Exists(modMain.ListXMLPath))
+
+        ' Unlicensed, the list file is not read.
+        modMain.dtFiles.Clear()
+        Assert.Equal("Total: 0, Visible: 0, Selected: 0", Totals(TestSupport.OpenMain()))
+        TestSupport.CloseMain()
+
+        ' Licensed, it is: the flag is set once the start's key check has put it False (the
+        ' layout, the search box's font with it, is applied after the check).
+        Dim Main As frmMAIN = GARRONO.My.MyProject.Forms.frmMAIN
+        AddHandler Main.txtSearch.FontChanged, Sub() modWebServices.Licensed = True
+        TestSupport.OpenMain()
+        Assert.Equal("Total: 2, Visible: 2, Selected: 0", Totals(Main))
+        Assert.Equal({"Waterloo", "Believe"}, Shown(Main, "Title"))
+
+        ' Licensed but not asked for: nothing is written.
+        File.Delete(modMain.ListXMLPath)
+        GARRONO.My.MySettings.Default.AutoLoadAndSaveList = False
+        TestSupport.CloseMain()
+        Assert.False(File.Exists(modMain.ListXMLPath))
+    End Sub
+
 End Class

@@ -33,7 +33,13 @@ Friend Module TestSupport
         modWebServices.Licensed = False
         modMain.dtFiles.Clear()
         modMain.Cancelled = False
-        GARRONO.My.MySettings.Default.Reset()
+        modMain.bDupSearch = False
+        modMain.bDDupSearch = False
+        ' Mono's Reset reads back the values an earlier test saved: each setting gets its default, saved.
+        For Each Setting As System.Configuration.SettingsProperty In GARRONO.My.MySettings.Default.Properties
+            GARRONO.My.MySettings.Default(Setting.Name) = New System.Configuration.SettingsPropertyValue(Setting).PropertyValue
+        Next
+        GARRONO.My.MySettings.Default.Save()
         PointServiceAtStandIn()
         Environment.SetEnvironmentVariable("PATH", Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/bin")) & ":" & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("XDG_OPEN_LOG", Path.Combine(Dir, "Opened.txt"))

@@ -57,7 +57,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Public ReadOnly Property Rows As RowsCollection
         Public ReadOnly Property Selected As Selected
 
-        ''' <summary>The row last clicked or moved to with the keys.</summary>
+        ''' <summary>The row last clicked or moved to with the keys, or else the first row a
+        ''' selection set in code took in.</summary>
         Public ReadOnly Property ActiveRow As UltraGridRow
             Get
                 Return If(IsShown(_activeRow), _activeRow, Nothing)
@@ -250,6 +251,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 View.SelectRow(row.Index, value)
                 Syncing = False
             End If
+            ActivateSelected()
             OnAfterSelectChange()
         End Sub
 
@@ -266,7 +268,14 @@ Namespace Infragistics.Win.UltraWinGrid
                 End If
             Next
             Syncing = False
-            If changed Then OnAfterSelectChange()
+            If Not changed Then Exit Sub
+            ActivateSelected()
+            OnAfterSelectChange()
+        End Sub
+
+        ''' <summary>A selection set in code makes its first row the active one when no row is.</summary>
+        Private Sub ActivateSelected()
+            If Not IsShown(_activeRow) Then _activeRow = Rows.Items.FirstOrDefault(Function(r) r.IsSelected)
         End Sub
 
         ''' <summary>
@@ -483,6 +492,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub Dispose(disposing As Boolean)
             ' Mono's DataGridView fails to dispose of itself while rows are selected.
             If disposing Then ClearViewRows()
+            ' A grid gone stops following its data source, which outlives it (modMain's dtFiles).
+            If disposing AndAlso _list IsNot Nothing Then RemoveHandler _list.ListChanged, AddressOf ListChanged
             MyBase.Dispose(disposing)
         End Sub
 
