@@ -209,12 +209,13 @@ Public Class ListTests
         TestSupport.CloseMain()
     End Sub
 
-    ''' <summary>The middle of a column's header, or of a row, in the DataGridView.</summary>
+    ''' <summary>The middle of a column's header in the DataGridView.</summary>
     Private Shared Function HeaderOf(ByVal Main As frmMAIN, ByVal Column As String) As Drawing.Point
         Dim R As Drawing.Rectangle = ListView(Main).GetCellDisplayRectangle(ListView(Main).Columns(Column).Index, -1, False)
         Return New Drawing.Point(R.X + R.Width \ 2, R.Y + R.Height \ 2)
     End Function
 
+    ''' <summary>A point on a row of the DataGridView.</summary>
     Private Shared Function RowAt(ByVal Main As frmMAIN, ByVal Index As Integer) As Drawing.Point
         Dim R As Drawing.Rectangle = ListView(Main).GetRowDisplayRectangle(Index, False)
         Return New Drawing.Point(R.X + 40, R.Y + R.Height \ 2)
@@ -365,6 +366,7 @@ Public Class ListTests
         Main.menuFontSize10.PerformClick()
         Main.cmSortTAD.PerformClick()
         Dim Order As String() = ColumnOrder(Main)
+        Assert.NotEqual(GridColumns, Order)
         TestSupport.CloseMain()
 
         GARRONO.My.MySettings.Default.Reload()
@@ -412,6 +414,7 @@ Public Class ListTests
         ' Asked for in an earlier run (the start reads the saved settings anew).
         GARRONO.My.MySettings.Default.AutoLoadAndSaveList = True
         GARRONO.My.MySettings.Default.Save()
+        ' Unlicensed: nothing is written.
         TestSupport.OpenMain()
         TestSupport.CloseMain()
         Assert.False(File.Exists(modMain.ListXMLPath))
