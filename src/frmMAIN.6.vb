@@ -316,16 +316,10 @@ Partial Public Class frmMAIN
                             Case FileTypes.MP3G
                                 Dim oFInfo As New System.IO.FileInfo(sFilePath)
 
-                                ' The archive is extracted beside itself. The extracted pair is
-                                ' then renamed from sOldFileName to sFileName.
+                                ' The entries are renamed after sFileName, whatever they were
+                                ' called, and the archive is extracted beside itself.
+                                RenameZipFileContents(sFilePath, sFileName)
                                 UnZipMP3GToPath(sFilePath, oFInfo.DirectoryName)
-                                Try
-                                    ' A rename failure here is ignored, for example when the
-                                    ' extracted names already match sFileName.
-                                    My.Computer.FileSystem.RenameFile(oFInfo.DirectoryName & "\" & sOldFileName & ".mp3", sFileName & ".mp3")
-                                    My.Computer.FileSystem.RenameFile(oFInfo.DirectoryName & "\" & sOldFileName & ".cdg", sFileName & ".cdg")
-                                Catch ex As Exception
-                                End Try
 
                                 If DeleteOriginalFile Then File.Delete(sFilePath)
 
@@ -420,8 +414,8 @@ Partial Public Class frmMAIN
 
         If FileType = FileTypes.MP3GZIP Then
 
-            ' The archive path is passed as both arguments before extraction.
-            RenameZipFileContents(sFilePath, sFilePath)
+            ' The entries are renamed after the song's file name before extraction.
+            RenameZipFileContents(sFilePath, sFileName)
 
             If UnZipFile(sFilePath) Then ' Good UnZip
 
