@@ -197,6 +197,154 @@ Public Class FileJobTests
         TestSupport.CloseMain()
     End Sub
 
+    <Fact>
+    Public Sub Dragging_ASelectedRowOutOfTheGridInHostingMode_StagesItsSongForTheDrop()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Zip("SC100-06 - Abba - Mamma Mia", "track"))
+        Main.menuKJMode.PerformClick()
+        SelectRows(Main, "SC100-06 - Abba - Mamma Mia")
+        Dim View As Windows.Forms.DataGridView = Main.ugTitles.Controls(0)
+        Dim Row As Integer = Enumerable.Range(0, Main.ugTitles.Rows.Count).First(Function(I) Main.ugTitles.Rows(I).Selected)
+        Dim Cell As Drawing.Rectangle = View.GetCellDisplayRectangle(View.Columns.Cast(Of Windows.Forms.DataGridViewColumn).First(Function(C) C.Visible).Index, Row, False)
+
+        ' The left button goes down on the selected row, moves away with it held, and comes up.
+        Post(View, &H201, 1, Cell.X + 5, Cell.Y + 5)
+        Post(View, &H200, 1, Cell.X + 45, Cell.Y + 45)
+        Post(View, &H202, 0, Cell.X + 45, Cell.Y + 45)
+        Windows.Forms.Application.DoEvents()
+
+        Assert.Equal({"SC100-06 - Abba - Mamma Mia.cdg", "SC100-06 - Abba - Mamma Mia.mp3"}, Names(modMain.PlayPath))
+        TestSupport.CloseMain()
+    End Sub
+
+#End Region
+
+#Region " The rules they rest on "
+
+    <Fact>
+    Public Sub WriteTags_SplitsTheDiscIDOnlyAtADashBeforeItsLastTwo_AndCutsID3v1TextTo30()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC8123 - Abba - The Day Before You Came To Stay Here"), Pair("AB1 - Abba - SOS"))
+        SelectRows(Main, "SC8123 - Abba - The Day Before You Came To Stay Here", "AB1 - Abba - SOS")
+
+        Run(Main, Main.cmMP3IDTagsWrite)
+
+        Assert.Equal("The Day Before You Came To Stay Here|Abba|SC8123| The Day Before You Came To Sta|Abba|SC8123|0",
+                     Tags(Path.Combine(Songs, "SC8123 - Abba - The Day Before You Came To Stay Here.mp3")))
+        Assert.Equal("SOS|Abba|AB1| SOS|Abba|AB1|0", Tags(Path.Combine(Songs, "AB1 - Abba - SOS.mp3")))
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub ReadTags_AppendsATwoDigitTrackAsItIs_AndPassesZipsBy()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Zip("SC100-06 - Abba - Mamma Mia", "track"))
+        WriteTags(Path.Combine(Songs, "SC100-05 - Abba - Waterloo.mp3"), "", "", "SC300", "12")
+        SelectRows(Main, "SC100-05 - Abba - Waterloo", "SC100-06 - Abba - Mamma Mia")
+
+        Run(Main, Main.cmMP3IDTagsRead)
+
+        Assert.Equal({"SC100-06 - Abba - Mamma Mia.zip", "SC300-12 - Abba - Waterloo.cdg", "SC300-12 - Abba - Waterloo.mp3"}, Names(Songs))
+        Assert.Equal({"SC100-06|Abba|Mamma Mia", "SC300-12|Abba|Waterloo"}, RowFields(Main))
+        Assert.Equal({"Open Folder / Auto-Correct"}, TestSupport.Shown)
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub KJPlay_WithoutASingerStagesNothing_AndADiscIDOfOneCharacterAddsNoBrackets()
+        Dim Main As frmMAIN = ImportSongs(Pair("A - Abba - Waterloo"))
+        SelectRows(Main, "A - Abba - Waterloo")
+
+        TestSupport.Answer(TestSupport.Pressing("Cancel"))
+        Press(Main, Windows.Forms.Keys.K)
+        TestSupport.WaitFor(Function() TestSupport.Shown.Count = 2)
+        Assert.Empty(Names(modMain.PlayPath))
+
+        TestSupport.Answer(TestSupport.Typing("Ann"))
+        AssertHandedOn(HandOff(Sub() Press(Main, Windows.Forms.Keys.K)), Path.Combine(modMain.PlayPath, "Ann ~ Waterloo - Abba.mp3"))
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub PlayTakesOneRow_TheFileJobsSeveral()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Mp3("SC100-07 - Abba - Fernando"))
+        SelectRows(Main, "SC100-05 - Abba - Waterloo", "SC100-07 - Abba - Fernando")
+
+        Main.menuTools.PerformClick()
+
+        Assert.False(Main.cmPlay.Enabled)
+        Assert.True({Main.cmMP3IDTagsWrite, Main.cmMP3IDTagsRead, Main.cmCopyFiles, Main.cmMoveFiles, Main.cmDelete, Main.cmExportConvert}.All(Function(I) I.Enabled))
+        Main.cmPopUp.Close()
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub CopyAndMove_RefuseADriveRoot_AndAskAgain_TillTheFolderPromptIsCancelled()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"))
+        SelectRows(Main, "SC100-05 - Abba - Waterloo")
+
+        Main.FolderBrowserDialog1.SelectedPath = "/"
+        TestSupport.Answer(TestSupport.Pressing("OK"), TestSupport.Pressing("OK"), TestSupport.Pressing("Cancel"))
+        Run(Main, Main.cmMoveFiles)
+
+        Assert.Equal("File System Limitation: Can not copy to the root of a drive.  Please select a folder.", TestSupport.Shown(2))
+        Assert.Equal(4, TestSupport.Shown.Count)
+        Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3"}, Names(Songs))
+        Assert.Equal(1, Main.ugTitles.Rows.Count)
+        Assert.Equal("", GARRONO.My.MySettings.Default.MovePath)
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub Delete_AnsweredNo_DeletesNothing()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"))
+        SelectRows(Main, "SC100-05 - Abba - Waterloo")
+
+        TestSupport.Answer(TestSupport.Pressing("No"))
+        Run(Main, Main.cmDelete)
+
+        Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3"}, Names(Songs))
+        Assert.Equal(1, Main.ugTitles.Rows.Count)
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub TheExportDialog_WantsAnExistingFolderNotARoot_AndRefusesTwoFieldFormatsInPlace()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"))
+        SelectRows(Main, "SC100-05 - Abba - Waterloo")
+
+        TestSupport.Answer(Later(Sub(F) ExportOK(F, True, "")), TestSupport.Pressing("OK"),
+                           Later(Sub(F) ExportOK(F, True, "/")), TestSupport.Pressing("OK"),
+                           Later(Sub(F) ExportOK(F, True, Path.Combine(Dir, "NoSuchFolder"))), TestSupport.Pressing("OK"),
+                           Later(Sub(F)
+                                     DirectCast(F, frmExport).rbConvert.Checked = True
+                                     DirectCast(F, frmExport).ddlTitleFormat.SelectedIndex = TitleFormats.MP3_AT
+                                 End Sub), TestSupport.Pressing("OK"),
+                           Later(Sub(F) ExportOK(F, False, "")), TestSupport.Pressing("OK"),
+                           TestSupport.Pressing("Cancel"))
+        Run(Main, Main.cmExportConvert)
+
+        Dim Conflict As String = "Conversion conflict: In place conversion not allowed when converting to a two field format.  Choose to export to a new location first."
+        Assert.Equal({"Human Error: You must first select a folder.",
+                      "File System Limitation Error: You can not choose the root of a drive as an export location. Please choose a folder.",
+                      "Human Error: Folder Doesn't Exist", Conflict, Conflict},
+                     TestSupport.Shown.Where(Function(S) S.Contains(": ")))
+        Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3"}, Names(Songs))
+        Assert.Equal(0, GARRONO.My.MySettings.Default.ExportTitleFormat)
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
+    Public Sub Export_Unzipped_CopiesAPairAsAPair_AndUnpacksAZip_UnderTheNewNames()
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Zip("SC100-06 - Abba - Mamma Mia", "track"))
+        Dim Dest As String = Directory.CreateDirectory(Path.Combine(Dir, "Export")).FullName
+        SelectRows(Main, "SC100-05 - Abba - Waterloo", "SC100-06 - Abba - Mamma Mia")
+
+        TestSupport.Answer(ExportDialog(True, Dest, TitleFormats.MP3G_TAD, FileTypes.MP3G, False))
+        Run(Main, Main.cmExportConvert)
+
+        Assert.Equal({"Mamma Mia - Abba - SC100-06.cdg", "Mamma Mia - Abba - SC100-06.mp3", "Waterloo - Abba - SC100-05.cdg", "Waterloo - Abba - SC100-05.mp3"}, Names(Dest))
+        Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3", "SC100-06 - Abba - Mamma Mia.zip"}, Names(Songs))
+        TestSupport.CloseMain()
+    End Sub
+
 #End Region
 
 #Region " Helpers "
@@ -261,20 +409,24 @@ Public Class FileJobTests
     End Sub
 
     ''' <summary>
-    ''' Presses a key in the grid: the key goes down and up in the message queue of the grid's
-    ''' focused inner view, as the window system delivers it, and the queue is run.
+    ''' Presses a key in the grid: it goes down and up in the message queue of the grid's focused
+    ''' inner view, as the window system delivers it, and the queue is run.
     ''' </summary>
     Private Sub Press(ByVal Main As frmMAIN, ByVal Key As Windows.Forms.Keys)
         Dim View As Windows.Forms.Control = Main.ugTitles.Controls(0)
         View.Focus()
+        Post(View, &H100, Key, 1, 0)   ' WM_KEYDOWN
+        Post(View, &H101, Key, 1, 0)   ' WM_KEYUP
+        Windows.Forms.Application.DoEvents()
+    End Sub
+
+    ''' <summary>Posts a window message to a control, its LParam made of X and Y.</summary>
+    Private Sub Post(ByVal Target As Windows.Forms.Control, ByVal Message As Integer, ByVal WParam As Integer, ByVal X As Integer, ByVal Y As Integer)
         Dim Forms As Reflection.Assembly = GetType(Windows.Forms.Control).Assembly
         Dim Msg As Type = Forms.GetType("System.Windows.Forms.Msg")
-        Dim Post As Reflection.MethodInfo = Forms.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage",
+        Dim PostMessage As Reflection.MethodInfo = Forms.GetType("System.Windows.Forms.XplatUI").GetMethod("PostMessage",
             Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(IntPtr), Msg, GetType(IntPtr), GetType(IntPtr)}, Nothing)
-        For Each Message As Integer In {&H100, &H101}   ' WM_KEYDOWN, WM_KEYUP
-            Post.Invoke(Nothing, {View.Handle, [Enum].ToObject(Msg, Message), New IntPtr(Key), New IntPtr(1)})
-        Next
-        Windows.Forms.Application.DoEvents()
+        PostMessage.Invoke(Nothing, {Target.Handle, [Enum].ToObject(Msg, Message), New IntPtr(WParam), New IntPtr((Y << 16) Or X)})
     End Sub
 
     ''' <summary>
@@ -323,6 +475,23 @@ Public Class FileJobTests
                    D.cbCommaFlip.Checked = CommaFlip
                    TestSupport.Click(F, "OK")
                End Sub
+    End Function
+
+    ''' <summary>Sets the Convert/Export dialog's mode and folder and presses OK.</summary>
+    Private Shared Sub ExportOK(ByVal F As Windows.Forms.Form, ByVal Export As Boolean, ByVal Folder As String)
+        Dim D As frmExport = F
+        D.rbExport.Checked = Export
+        D.rbConvert.Checked = Not Export
+        D.lblPath.Text = Folder
+        TestSupport.Click(F, "OK")
+    End Sub
+
+    ''' <summary>
+    ''' An answer run from the dialog's message loop once the answering timer has returned, so that a
+    ''' message box it opens can be answered in turn.
+    ''' </summary>
+    Private Shared Function Later(ByVal Act As Action(Of Windows.Forms.Form)) As Action(Of Windows.Forms.Form)
+        Return Sub(F) F.BeginInvoke(New Action(Sub() Act(F)))
     End Function
 
     ''' <summary>The file names in a folder, sorted.</summary>
