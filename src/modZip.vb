@@ -90,8 +90,8 @@ Module modZip
                     Next
 
                     ' CreateZipFile deletes the original archive first, then writes the two files
-                    ' to the same path.
-                    CreateZipFile(ZipFilePath, True, sPArray)
+                    ' to the same path; a slot left empty is left out.
+                    CreateZipFile(ZipFilePath, True, sPArray.Where(Function(P) P IsNot Nothing).ToArray())
                 Else
                     errCnt = errCnt + 1
                     S = S & "Error #" & errCnt.ToString & " - Zip failed to unzip for timestamp error fix." & vbCrLf

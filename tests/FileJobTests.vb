@@ -185,13 +185,20 @@ Public Class FileJobTests
         TestSupport.Answer(TestSupport.Pressing("OK"), TestSupport.Pressing("Yes"),
                            Sub(F)
                                Listed = DirectCast(F, frmBadFiles).txtFiles.Text
-                               TestSupport.Click(F, "Close")
+                               ' The list's Load runs the message loop under a wait cursor: Close
+                               ' is pressed once it has loaded.
+                               Dim Closer As New Windows.Forms.Timer With {.Interval = 50}
+                               AddHandler Closer.Tick, Sub()
+                                                           If F.Cursor Is Windows.Forms.Cursors.WaitCursor Then Return
+                                                           Closer.Stop()
+                                                           TestSupport.Click(F, "Close")
+                                                       End Sub
+                               Closer.Start()
                            End Sub)
         Run(Main, Main.cmCopyFiles)
 
         Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3"}, Names(Dest))
         Assert.StartsWith("Error(s) Encountered: There were problems encountered with 2 file(s).", TestSupport.Shown(2))
-        Dim Missing As String = Path.Combine(Songs, "SC100-07 - Abba - Fernando")
         Assert.Contains("SC100-07 - Abba - Fernando.mp3   ERROR(File does not exist)", Listed)
         Assert.Contains("SC100-07 - Abba - Fernando.cdg   ERROR(CDG file of the matching MP3)", Listed)
         TestSupport.CloseMain()
@@ -332,6 +339,33 @@ Public Class FileJobTests
     End Sub
 
     <Fact>
+    Public Sub TestingZipsOnImport_RestampsAnOldZip_WhenItHasNoAudioFileForTheFirstSlot()
+        NewSongs()
+        Using Z = IO.Compression.ZipFile.Open(Path.Combine(Songs, "SC100-06 - Abba - Mamma Mia.zip"), IO.Compression.ZipArchiveMode.Create)
+            Dim Entry = Z.CreateEntry("track.cdg")
+            Entry.LastWriteTime = New DateTimeOffset(1984, 6, 1, 0, 0, 0, TimeSpan.Zero)
+            Using W As New StreamWriter(Entry.Open())
+                W.Write("cdg")
+            End Using
+        End Using
+        Dim Main As frmMAIN = TestSupport.OpenMain()
+        TestSupport.Answer(Sub(F)
+                               Dim D As frmImportTitles = F
+                               D.lblPath.Text = Songs
+                               D.cbTestZips.Checked = True
+                               TestSupport.Click(F, "Import")
+                           End Sub)
+        Main.menuOpenFolder.PerformClick()
+
+        Using Z = IO.Compression.ZipFile.OpenRead(Path.Combine(Songs, "SC100-06 - Abba - Mamma Mia.zip"))
+            Assert.Equal({"SC100-06 - Abba - Mamma Mia.cdg"}, Z.Entries.Select(Function(E) E.FullName))
+            Assert.True(Z.Entries(0).LastWriteTime.Year > 1985)
+        End Using
+        Assert.Equal(1, Main.ugTitles.Rows.Count)
+        TestSupport.CloseMain()
+    End Sub
+
+    <Fact>
     Public Sub Export_Unzipped_CopiesAPairAsAPair_AndUnpacksAZip_UnderTheNewNames()
         Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Zip("SC100-06 - Abba - Mamma Mia", "track"))
         Dim Dest As String = Directory.CreateDirectory(Path.Combine(Dir, "Export")).FullName
@@ -350,11 +384,13 @@ Public Class FileJobTests
 #Region " Helpers "
 
     ''' <summary>Files made in Songs, a folder of a fresh program state; each returns the song's name.</summary>
+    Private Sub NewSongs()
+        Dir = TestSupport.NewProgramState()
+        Songs = Directory.CreateDirectory(Path.Combine(Dir, "Songs")).FullName
+    End Sub
+
     Private Function Mp3(ByVal Name As String) As String
-        If Songs Is Nothing Then
-            Dir = TestSupport.NewProgramState()
-            Songs = Directory.CreateDirectory(Path.Combine(Dir, "Songs")).FullName
-        End If
+        If Songs Is Nothing Then NewSongs()
         TestSupport.MakeMp3(Path.Combine(Songs, Name & ".mp3"))
         Return Name
     End Function

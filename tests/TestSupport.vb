@@ -66,6 +66,9 @@ Friend Module TestSupport
     End Function
 
     Friend Sub CloseMain()
+        ' Mono leaves a dialog's owner disabled when the dialog disposes itself (as the program's
+        ' dialogs do), and a disabled form ignores Close.
+        GARRONO.My.MyProject.Forms.frmMAIN.Enabled = True
         GARRONO.My.MyProject.Forms.frmMAIN.Close()
         Application.DoEvents()
     End Sub
