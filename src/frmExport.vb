@@ -18,7 +18,7 @@ Public Class frmExport
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Cancelled = True
         ' Closes the dialog without writing anything to settings.
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -60,7 +60,7 @@ Public Class frmExport
         My.Settings.ExportTitleFormat = ddlTitleFormat.SelectedIndex
         My.Settings.ExportFileType = ddlFileType.SelectedIndex
         My.Settings.ExportCommaFlip = cbCommaFlip.Checked
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click

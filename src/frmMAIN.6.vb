@@ -318,10 +318,20 @@ Partial Public Class frmMAIN
                             Case FileTypes.MP3G
                                 Dim oFInfo As New System.IO.FileInfo(sFilePath)
 
-                                ' The entries are renamed after sFileName, whatever they were
-                                ' called, and the archive is extracted beside itself.
+                                ' The entries are first renamed after sFileName, whatever they
+                                ' were called (sOldFileName is set by Export only).
                                 RenameZipFileContents(sFilePath, sFileName)
+
+                                ' The archive is extracted beside itself. The extracted pair is
+                                ' then renamed from sOldFileName to sFileName.
                                 UnZipMP3GToPath(sFilePath, oFInfo.DirectoryName)
+                                Try
+                                    ' A rename failure here is ignored, for example when the
+                                    ' extracted names already match sFileName.
+                                    My.Computer.FileSystem.RenameFile(oFInfo.DirectoryName & "\" & sOldFileName & ".mp3", sFileName & ".mp3")
+                                    My.Computer.FileSystem.RenameFile(oFInfo.DirectoryName & "\" & sOldFileName & ".cdg", sFileName & ".cdg")
+                                Catch ex As Exception
+                                End Try
 
                                 If DeleteOriginalFile Then File.Delete(sFilePath)
 

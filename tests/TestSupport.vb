@@ -102,6 +102,8 @@ Friend Module TestSupport
             Dim Text As Object = Top.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Top)
             Shown.Add(Top.Text & If(Text Is Nothing, "", ": " & Text.ToString))
             LastAnswered = Top
+            ' A dialog shown again later (the same form) is a new dialog to answer.
+            AddHandler Top.VisibleChanged, Sub(Dialog, Args) If LastAnswered Is Dialog AndAlso Not DirectCast(Dialog, Form).Visible Then LastAnswered = Nothing
             Pending.Dequeue()(Top)
         ElseIf (Now - OpenSince).TotalSeconds > 5 Then
             Shown.Add("UNANSWERED " & Top.Text)
