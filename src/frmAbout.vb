@@ -36,7 +36,7 @@ Public Class frmAbout
 
 
     Private Sub hlLSwebsite_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles hlLSwebsite.LinkClicked
-        System.Diagnostics.Process.Start("http://www.Calletix.com")
+        Shell("cmd /C start http://www.Calletix.com", AppWinStyle.Hide)
     End Sub
 
     Private Sub timerCreditScroll_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerCreditScroll.Tick

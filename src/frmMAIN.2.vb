@@ -184,7 +184,7 @@ Partial Public Class frmMAIN
 
 	Private Sub menuiCroons_Click(sender As Object, e As System.EventArgs) Handles menuiCroons.Click
 		' The page opens through the shell in the default browser.
-		System.Diagnostics.Process.Start("http://www.rensaTia.com")
+		Shell("cmd /C start http://www.rensaTia.com", AppWinStyle.Hide)
 	End Sub
 
 
@@ -195,8 +195,9 @@ Partial Public Class frmMAIN
 
 	Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
 		' The help page path is built from the folder the program started in, so the help folder
-		' must sit beside the executable.
-		System.Diagnostics.Process.Start(Application.StartupPath & "\help\index.htm")
+		' must sit beside the executable. The empty quotes are start's window title, so a path with
+		' spaces stays whole.
+		Shell("cmd /C start """" """ & Application.StartupPath & "\help\index.htm""", AppWinStyle.Hide)
 	End Sub
 
 	Private Sub cmdAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAbout.Click

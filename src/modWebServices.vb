@@ -98,7 +98,7 @@ Friend Module modWebServices
             Dim VI As com.calletix.VersionInfo = objWebService.VersionCheck("GARRONO3")
             If New Version(VI.Version) > New Version(Application.ProductVersion) Then
                 If MsgBox("Version " & VI.Version & " is available; this is version " & Application.ProductVersion & "." & vbCrLf & vbCrLf & "Open the web site to download it?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "New Version") = MsgBoxResult.Yes Then
-                    Process.Start("http://www.Calletix.com")
+                    Shell("cmd /C start http://www.Calletix.com", AppWinStyle.Hide)
                 End If
             End If
         Catch ex As Exception
