@@ -114,7 +114,7 @@ Partial Class frmAbout
         Me.lblVersion.ForeColor = System.Drawing.Color.SteelBlue
         Me.lblVersion.Location = New System.Drawing.Point(658, 153)
         Me.lblVersion.Name = "lblVersion"
-        Me.lblVersion.Size = New System.Drawing.Size(312, 16)
+        Me.lblVersion.Size = New System.Drawing.Size(312, 20)
         Me.lblVersion.TabIndex = 13
         Me.lblVersion.Text = "Version"
         Me.lblVersion.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -155,12 +155,12 @@ Partial Class frmAbout
         Me.BackColor = System.Drawing.Color.White
         Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)
         Me.ClientSize = New System.Drawing.Size(994, 507)
-        Me.Controls.Add(Me.panelCredits)
         Me.Controls.Add(Me.hlLSwebsite)
         Me.Controls.Add(Me.cmdOK)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.lblVersion)
+        Me.Controls.Add(Me.panelCredits)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False

@@ -105,9 +105,11 @@ Public Class DialogTests
     <Fact>
     Public Sub About_ShowsTheVersionAndTrialMode_ScrollsTheCredits_AndOpensTheWebSite()
         Dim Main As frmMAIN = TestSupport.OpenMain()
-        Dim Version As String = "", Licensee As String = "", Credits As String = "", Tops As New List(Of Integer), Links() As String = {}
+        Dim Version As String = "", Licensee As String = "", Credits As String = "", Tops As New List(Of Integer), Links() As String = {}, Seen As New List(Of Boolean)
         TestSupport.Answer(Sub(F)
                                Dim A As frmAbout = F
+                               ' Mono draws no text in a label lower than its font; the link is on top.
+                               Seen.AddRange({A.lblVersion.Height >= A.lblVersion.Font.Height, A.GetChildAtPoint(New System.Drawing.Point(A.hlLSwebsite.Left + 5, A.hlLSwebsite.Top + 5)) Is A.hlLSwebsite})
                                Version = A.lblVersion.Text
                                Licensee = A.lblLicensee.Text
                                Credits = A.txtCredits.Text
@@ -123,6 +125,7 @@ Public Class DialogTests
 
         Dim Info As Reflection.AssemblyInformationalVersionAttribute = GetType(frmAbout).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyInformationalVersionAttribute), False)(0)
         Assert.Equal("Version " & Info.InformationalVersion, Version)
+        Assert.Equal({True, True}, Seen)
         Assert.Equal("Trial Mode", Licensee)
         Assert.StartsWith("Developed by", Credits)
         Assert.True(Tops(1) < Tops(0) - 3)
