@@ -30,7 +30,9 @@ Public Class frmAbout
 
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        ' Disposing closes the form and also disposes the timer held in its component container.
+        ' Closing raises FormClosed, on which Mono enables the main window again; disposing also
+        ' disposes the timer held in its component container.
+        Me.Close()
         Me.Dispose()
     End Sub
 

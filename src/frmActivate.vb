@@ -22,6 +22,8 @@ Friend Class frmActivate
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        ' Closing before disposing raises FormClosed, on which Mono enables the main window again.
+        Me.Close()
         Me.Dispose()
     End Sub
     ''' <summary>
@@ -49,6 +51,7 @@ Friend Class frmActivate
             Me.Enabled = False
             If Me.DoActivation(Name, Key) = True Then
                 MsgBox("Activation Complete", MsgBoxStyle.Information, "Success")
+                Me.Close()
                 Me.Dispose()
             Else
                 MsgBox("Activation failed" & vbCrLf & vbCrLf & "Click OK for details.  You may want to copy the contents of the details and send them to Calletix for review to help resolve the problem.", MsgBoxStyle.Critical, "Error")
@@ -75,6 +78,7 @@ Friend Class frmActivate
             Me.Enabled = False
             If DoDeActivation(Name, Key) Then
                 MsgBox("DeActivation Complete" & vbCrLf & vbCrLf & "License is now available for activation on another machine.", MsgBoxStyle.Information, "Success")
+                Me.Close()
                 Me.Dispose()
             Else
                 MsgBox("DeActivation failed" & vbCrLf & vbCrLf & "Click OK for details.  You may want to copy the contents of the details and send them to Calletix for review to help resolve the problem.", MsgBoxStyle.Critical, "Error")

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Shows the two stored preferences as check boxes, saves both on OK, and closes without saving on
-''' Cancel; both buttons end the dialog by disposing it.
+''' Cancel; both buttons end the dialog by closing and disposing it (Mono enables the main window
+''' again only when the dialog is closed).
 ''' </summary>
 Public Class frmOptions
 
@@ -16,10 +17,12 @@ Public Class frmOptions
         My.Settings.AutoLoadAndSaveList = cbAutoSave.Checked
         My.Settings.AutoWriteMP3IDTags = cbAutoWriteMP3IDTags.Checked
         My.Settings.Save()
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

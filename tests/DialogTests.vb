@@ -41,6 +41,8 @@ Public Class DialogTests
                                TestSupport.Click(A, "Close")
                            End Sub)
         Main.cmdActivate.PerformClick()
+        ' The main window is usable again once the dialog has gone.
+        Assert.True(Main.Enabled)
         TestSupport.CloseMain()
 
         Assert.Equal({"License Activation"}, TestSupport.Shown)
@@ -121,6 +123,8 @@ Public Class DialogTests
                                TestSupport.Click(A, "OK")
                            End Sub)
         Main.cmdAbout.PerformClick()
+        ' The main window is usable again once the dialog has gone.
+        Assert.True(Main.Enabled)
         TestSupport.CloseMain()
 
         Dim Info As Reflection.AssemblyInformationalVersionAttribute = GetType(frmAbout).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyInformationalVersionAttribute), False)(0)
@@ -143,6 +147,8 @@ Public Class DialogTests
                                TestSupport.Click(O, "OK")
                            End Sub)
         Main.menuOptions.PerformClick()
+        ' The main window is usable again once the dialog has gone.
+        Assert.True(Main.Enabled)
         TestSupport.CloseMain()
 
         Assert.Equal({True, False}, Seen)
@@ -165,6 +171,8 @@ Public Class DialogTests
                                TestSupport.Click(O, "OK")
                            End Sub)
         Main.menuOptions.PerformClick()
+        ' The main window is usable again once the dialog has gone.
+        Assert.True(Main.Enabled)
         TestSupport.CloseMain()
 
         Assert.Equal({False, True}, Seen)
