@@ -36,6 +36,8 @@ Public Class DialogTests
                                Dim A As frmActivate = F
                                Seen.AddRange({A.txtName.Text, A.txtName.ReadOnly, A.txtKey.Text, A.txtKey.ReadOnly, A.lblNotLicensed.Visible, A.cmdActivate.Enabled, A.cmdRemoveLicense.Enabled})
                                ClickLink(A.llWebSite)
+                               ' Each opener is a process of its own: one at a time keeps their order.
+                               Opened(1)
                                ClickLink(A.llSLA)
                                Links = Opened(2)
                                TestSupport.Click(A, "Close")
