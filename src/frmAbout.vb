@@ -30,13 +30,15 @@ Public Class frmAbout
 
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        ' Disposing closes the form and also disposes the timer held in its component container.
+        ' Closing raises FormClosed, on which Mono enables the main window again; disposing also
+        ' disposes the timer held in its component container.
+        Me.Close()
         Me.Dispose()
     End Sub
 
 
     Private Sub hlLSwebsite_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles hlLSwebsite.LinkClicked
-        System.Diagnostics.Process.Start("http://www.Calletix.com")
+        Shell("cmd /C start http://www.Calletix.com", AppWinStyle.Hide)
     End Sub
 
     Private Sub timerCreditScroll_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerCreditScroll.Tick

@@ -500,8 +500,7 @@ Partial Public Class frmMAIN
 
         Dim sPlayFile As String = AddToPlayFolder(sSinger)
         If sPlayFile <> "" Then
-            Dim proc As Process
-            proc = Process.Start(sPlayFile)
+            Shell("cmd /C start """" """ & sPlayFile & """", AppWinStyle.Hide)
         End If
     End Sub
 

@@ -466,8 +466,8 @@ Public Class FileJobTests
     End Sub
 
     ''' <summary>
-    ''' Runs a job that ends in Process.Start and returns what that raised, whether straight out of a
-    ''' menu click or, from a key press, to the message loop's ThreadException.
+    ''' Runs a job that ends in handing a file to the opener and returns what that raised, whether
+    ''' straight out of a menu click or, from a key press, to the message loop's ThreadException.
     ''' </summary>
     Private Function HandOff(ByVal Job As Action) As Exception
         Dim Raised As Exception = Nothing
@@ -476,27 +476,18 @@ Public Class FileJobTests
         Try
             Job()
             TestSupport.WaitFor(Function() Raised IsNot Nothing OrElse File.Exists(Path.Combine(Dir, "Opened.txt")))
-        Catch ex As ComponentModel.Win32Exception
-            Raised = ex
         Finally
             RemoveHandler Windows.Forms.Application.ThreadException, Catcher
         End Try
         Return Raised
     End Function
 
-    ''' <summary>
-    ''' The staged file was handed to the desktop's opener: the xdg-open stand-in recorded it, or, with
-    ''' a Mono whose Process.Start lacks the xdg-open fallback (6.8 as built by Debian), Process.Start
-    ''' refused the file with a Win32Exception and nothing was recorded.
-    ''' </summary>
+    ''' <summary>The staged file was handed to the desktop's opener: the xdg-open stand-in recorded it.</summary>
     Private Sub AssertHandedOn(ByVal Raised As Exception, ByVal Staged As String)
         Assert.True(File.Exists(Staged), Staged)
-        If Raised Is Nothing Then
-            TestSupport.WaitFor(Function() File.ReadAllText(Path.Combine(Dir, "Opened.txt")).Contains(Path.GetFileName(Staged)))
-            Assert.Equal(Path.GetFullPath(Staged), Path.GetFullPath(File.ReadAllLines(Path.Combine(Dir, "Opened.txt")).Last()))
-        Else
-            Assert.IsType(Of ComponentModel.Win32Exception)(Raised)
-        End If
+        Assert.Null(Raised)
+        TestSupport.WaitFor(Function() File.Exists(Path.Combine(Dir, "Opened.txt")) AndAlso File.ReadAllText(Path.Combine(Dir, "Opened.txt")).Contains(Path.GetFileName(Staged)))
+        Assert.Equal(Path.GetFullPath(Staged), Path.GetFullPath(File.ReadAllLines(Path.Combine(Dir, "Opened.txt")).Last()))
     End Sub
 
     ''' <summary>Answers the Convert/Export dialog.</summary>
