@@ -279,7 +279,7 @@ Partial Public Class frmMAIN
                                 FRow.CP = False
                             End If
                             FRow.FileName = sCleanFileName
-                            FRow.FullPath = diWalkDir.FullName & "\" & sCleanFileName & sFileExt
+                            FRow.FullPath = diWalkDir.FullName & "\" & sCleanFileName & diWalkFile.Extension
                         Else
                             FRow.CP = False
                             FRow.FileName = sFileName
@@ -367,7 +367,7 @@ ExitLoops:
 
     ''' <summary>
     ''' Returns how many separators the name contains, stores their 1-based positions in the shared
-    ''' iSP array and sets sSeparator. " - " wins with any count, " -- " only with exactly two, and
+    ''' iSP array and sets sSeparator. " - " wins with any count, then " -- " with any count, and
     ''' otherwise every single hyphen counts; a name with no hyphen returns 0 and leaves both shared
     ''' fields unchanged.
     ''' </summary>
@@ -407,9 +407,7 @@ ExitLoops:
             End If
         Next i
 
-        ' Any count other than two falls through: "A -- B" has one " -- ", so the hyphen pass
-        ' counts positions 3 and 4 and returns 2 with sSeparator "-".
-        If sp = 2 Then
+        If sp > 0 Then
             sSeparator = " -- "
             FormatCheck = sp
             Exit Function

@@ -59,7 +59,7 @@ Partial Public Class frmMAIN
                                 Else
                                     sDiscID = Mid(R, 1, X - 1)
                                     R = Mid(R, X + 1, Len(R) - X)
-                                    X = iSP(1)
+                                    X = iSP(1) - X
                                     sArtist = Mid(R, 1, X - 1)
                                     sTitle = Mid(R, X + iSL)
                                 End If
@@ -177,10 +177,9 @@ Partial Public Class frmMAIN
 
                         If F = 2 Then
                             sDiscID = Mid(R, 1, iSP(1) - 1)
-                            ' This cut runs through position iSP(2), one character past the title.
-                            ' With a separator that starts with a space, the Trim below removes
-                            ' that extra character.
-                            sTitle = Mid(R, iSP(1) + iSL, iSP(2) - (iSP(1) + iSL - 1))
+                            ' This cut ends just before position iSP(2), where the next separator
+                            ' starts.
+                            sTitle = Mid(R, iSP(1) + iSL, iSP(2) - (iSP(1) + iSL))
                             sArtist = Mid(R, iSP(2) + iSL)
                         Else
                             sTitle = R
@@ -194,7 +193,7 @@ Partial Public Class frmMAIN
                             sArtist = Mid(R, 1, iSP(1) - 1)
                             ' Uses the same cuts as the branch above, in the order artist, title,
                             ' disc.
-                            sTitle = Mid(R, iSP(1) + iSL, iSP(2) - (iSP(1) + iSL - 1))
+                            sTitle = Mid(R, iSP(1) + iSL, iSP(2) - (iSP(1) + iSL))
                             sDiscID = Mid(R, iSP(2) + iSL)
                         Else
                             sTitle = R
@@ -207,7 +206,7 @@ Partial Public Class frmMAIN
                         If F = 2 Then
                             sTitle = Mid(R, 1, iSP(1) - 1)
                             ' Uses the same cuts again, in the order title, artist, disc.
-                            sArtist = Mid(R, iSP(1) + iSL, iSP(2) - (iSP(1) + iSL - 1))
+                            sArtist = Mid(R, iSP(1) + iSL, iSP(2) - (iSP(1) + iSL))
                             sDiscID = Mid(R, iSP(2) + iSL)
                         Else
                             sTitle = R
@@ -245,12 +244,12 @@ Partial Public Class frmMAIN
                     Case TitleFormats.MP3G_D_AT
 
                         If F = 1 Then
-                            ' The title always starts 3 characters past iSP(1), whatever iSL is.
-                            ' The artist part is then split at its first space from position 2.
+                            ' The title starts just past the separator at iSP(1). The artist part
+                            ' is then split at its first space from position 2.
                             ' "SC01 Artist - Song" gives "SC01", "Artist" and "Song".
                             X = iSP(1)
                             sArtist = Mid(R, 1, X - 1)
-                            sTitle = Mid(R, X + 3)
+                            sTitle = Mid(R, X + iSL)
                             For X = 2 To sArtist.Length - 1
                                 If Mid(sArtist, X, 1) = " " Then Exit For
                             Next
