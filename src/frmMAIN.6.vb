@@ -154,6 +154,8 @@ Partial Public Class frmMAIN
         Dim sNewPath2 As String
 
         Try
+            ' Mono's Rename refuses a file's own path, so a file whose name stays is not renamed.
+            If FileType <> FileTypes.MP3GZIP AndAlso oFInfo.FullName = New System.IO.FileInfo(sNewPath).FullName Then GoTo Renamed
             Select Case FileType
                 Case FileTypes.MP3G
                     ' An MP3+G song is a pair of files, so the mp3 is renamed first and the cdg
@@ -178,6 +180,7 @@ Partial Public Class frmMAIN
                 Case Else 'Other 
                     FileSystem.Rename(sFilePath, sNewPath)
             End Select
+Renamed:
 
             ' Because sNewPath keeps the original extension, sFilePath points at the zip, the mp3
             ' or the other file as appropriate.

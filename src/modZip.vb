@@ -76,7 +76,7 @@ Module modZip
                     Dim DI As New DirectoryInfo(UnZipPath)
                     Dim FI As FileSystemInfo         'USED TO HOLD THE TOP LEVEL FOLDers from the directory
                     ' Slot 0 takes the .mp3 or .wma file and slot 1 takes the .cdg file; these two
-                    ' paths are the only files put back in the archive.
+                    ' paths, those found, are the only files put back in the archive.
                     Dim sPArray(1) As String
 
                     For Each FI In DI.GetFileSystemInfos
@@ -91,7 +91,7 @@ Module modZip
 
                     ' CreateZipFile deletes the original archive first, then writes the two files
                     ' to the same path.
-                    CreateZipFile(ZipFilePath, True, sPArray)
+                    CreateZipFile(ZipFilePath, True, sPArray.Where(Function(P) P IsNot Nothing).ToArray())
                 Else
                     errCnt = errCnt + 1
                     S = S & "Error #" & errCnt.ToString & " - Zip failed to unzip for timestamp error fix." & vbCrLf
@@ -203,7 +203,7 @@ Module modZip
         Try
             ' The file rename is skipped when the path is unchanged, but the entries are still
             ' renamed.
-            If FilePath <> NewPath Then Rename(FilePath, NewPath)
+            If FI.FullName <> New FileInfo(NewPath).FullName Then Rename(FilePath, NewPath)
 
             Return RenameZipFileContents(NewPath, NewName)
         Catch ex As Exception
