@@ -96,7 +96,8 @@ Public Class frmImportTitles
                     lblScan.Visible = False
                     Exit Sub
                 End If
-                ' The form stays disabled on this path because it is closed below.
+                ' Enabled again before it is closed below: Mono ignores Close on a disabled form.
+                Me.Enabled = True
                 Me.Cursor = Cursors.Default
             End If
         End If

@@ -154,13 +154,13 @@ Partial Public Class frmMAIN
         Dim sNewPath2 As String
 
         Try
-            ' A name that stays the same is left alone: Mono's Rename refuses it as a file that
-            ' already exists.
+            ' Mono's Rename refuses a file's own path, so a file whose name stays is not renamed.
+            If FileType <> FileTypes.MP3GZIP AndAlso oFInfo.FullName = New System.IO.FileInfo(sNewPath).FullName Then GoTo Renamed
             Select Case FileType
                 Case FileTypes.MP3G
                     ' An MP3+G song is a pair of files, so the mp3 is renamed first and the cdg
                     ' beside it second.
-                    If sNewPath <> sFilePath Then FileSystem.Rename(sFilePath, sNewPath)
+                    FileSystem.Rename(sFilePath, sNewPath)
 
                     S2 = sFilePath
                     ' The cdg path is made by overwriting the last three characters of the mp3
@@ -170,7 +170,7 @@ Partial Public Class frmMAIN
                     sNewPath2 = sNewPath
                     Mid(sNewPath2, Len(sNewPath2) - 2, 3) = "cdg"
 
-                    If sNewPath2 <> S2 Then FileSystem.Rename(S2, sNewPath2)
+                    FileSystem.Rename(S2, sNewPath2)
                 Case FileTypes.MP3GZIP
 
                     ' Zip archives go through RenameZipFile with the bare new name. A False result
@@ -178,8 +178,9 @@ Partial Public Class frmMAIN
                     If Not RenameZipFile(sFilePath, NewName) Then Return False
 
                 Case Else 'Other 
-                    If sNewPath <> sFilePath Then FileSystem.Rename(sFilePath, sNewPath)
+                    FileSystem.Rename(sFilePath, sNewPath)
             End Select
+Renamed:
 
             ' Because sNewPath keeps the original extension, sFilePath points at the zip, the mp3
             ' or the other file as appropriate.

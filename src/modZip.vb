@@ -203,7 +203,7 @@ Module modZip
         Try
             ' The file rename is skipped when the path is unchanged, but the entries are still
             ' renamed.
-            If FilePath <> NewPath Then Rename(FilePath, NewPath)
+            If FI.FullName <> New FileInfo(NewPath).FullName Then Rename(FilePath, NewPath)
 
             Return RenameZipFileContents(NewPath, NewName)
         Catch ex As Exception
