@@ -97,6 +97,8 @@ Public Class ImportTests
         Assert.Equal("Visible: 5", Main.lblVisible.Text)
         Assert.True(Main.ugTitles.DisplayLayout.Bands(0).Columns("CP").Hidden)
         Assert.Equal({"Open Folder / Auto-Correct"}, TestSupport.Shown)
+        ' The dialog closed without leaving the main window disabled.
+        Assert.True(Main.Enabled)
         TestSupport.CloseMain()
     End Sub
 
@@ -282,6 +284,7 @@ Public Class ImportTests
             Assert.Equal("Error: Can not append.  There are overlaps between the currently listed files and the chosen directory", TestSupport.Shown(TestSupport.Shown.Count - 1))
             Assert.Equal({"SC01 - Abba - Waterloo", "SC02 - Queen - Bohemian Rhapsody", "SC03 - Toto - Africa"}, modMain.dtFiles.Rows.Cast(Of DataRow).Select(Function(R) R("FileName").ToString).OrderBy(Function(S) S))
             Assert.Equal("Total: 3", Main.lblTotal.Text)
+            Assert.True(Main.Enabled)
         Finally
             modWebServices.Licensed = False
             TestSupport.CloseMain()
@@ -319,6 +322,7 @@ Public Class ImportTests
         Assert.Equal({"Open Folder / Auto-Correct", "Bad Files List", "Save As", "Browse For Folder", "Finished Moving: 2 files moved"}, TestSupport.Shown.Where(Function(S) Not S.StartsWith("GARRONO")))
         Assert.Equal(1, Main.ugTitles.Rows.Count)
         Assert.Equal("Total: 1", Main.lblTotal.Text)
+        Assert.True(Main.Enabled)
         TestSupport.CloseMain()
     End Sub
 
