@@ -195,9 +195,8 @@ Partial Public Class frmMAIN
 
 	Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
 		' The help page path is built from the folder the program started in, so the help folder
-		' must sit beside the executable. The empty quotes are start's window title, so a path with
-		' spaces stays whole.
-		Shell("cmd /C start """" """ & Application.StartupPath & "\help\index.htm""", AppWinStyle.Hide)
+		' must sit beside the executable.
+		ShellOpen(Application.StartupPath & "\help\index.htm")
 	End Sub
 
 	Private Sub cmdAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAbout.Click
@@ -379,9 +378,9 @@ Partial Public Class frmMAIN
 
 	Private Sub cmPlay_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmPlay.Click
 		' An empty path from AddToPlayFolder means nothing is played; otherwise the shell opens
-		' the file with its associated program (start's first quotes are its window title).
+		' the file with its associated program.
 		Dim FullPath As String : FullPath = AddToPlayFolder("")
-		If FullPath <> "" Then Shell("cmd /C start """" """ & FullPath & """", AppWinStyle.Hide)
+		If FullPath <> "" Then ShellOpen(FullPath)
 		' LastCommand is set to Play whether or not a file was started, so F4 repeats Play either
 		' way.
 		LastCommand = FPTs.Play

@@ -501,7 +501,7 @@ Renamed:
 
         Dim sPlayFile As String = AddToPlayFolder(sSinger)
         If sPlayFile <> "" Then
-            Shell("cmd /C start """" """ & sPlayFile & """", AppWinStyle.Hide)
+            ShellOpen(sPlayFile)
         End If
     End Sub
 

@@ -243,6 +243,14 @@ Friend Module modMain
     End Sub
 
     ''' <summary>
+    ''' Hands a file to the program the shell associates with it, as frmActivate hands its addresses
+    ''' to cmd's start. The empty quotes are start's window title, so a path with spaces stays whole.
+    ''' </summary>
+    Friend Sub ShellOpen(ByVal FilePath As String)
+        Shell("cmd /C start """" """ & FilePath & """", AppWinStyle.Hide)
+    End Sub
+
+    ''' <summary>
     ''' Reads the old version's config file into My.Settings, one Name=Value line a setting, and
     ''' renames it so that it is read only once. A line that names no setting, or whose value
     ''' doesn't fit the setting's type, is skipped.

@@ -255,7 +255,7 @@ Namespace Infragistics.Win.UltraWinGrid
             OnAfterSelectChange()
         End Sub
 
-        ''' <summary>Selects the rows the test picks and no others.</summary>
+        ''' <summary>Selects the rows the caller picks and no others.</summary>
         Friend Sub ChangeSelection(selects As Func(Of UltraGridRow, Boolean))
             Dim changed = False
             Syncing = True
