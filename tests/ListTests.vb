@@ -72,6 +72,16 @@ Public Class ListTests
         Return Enumerable.Range(0, Main.ugTitles.Rows.Count).Select(Function(I) CStr(Main.ugTitles.Rows(I).Cells(Column).Value)).ToArray()
     End Function
 
+    ''' <summary>Whether the cell (row -1: the header) shows anything inside its borders but its back colour.</summary>
+    Private Shared Function DrawsText(ByVal View As DataGridView, ByVal Column As String, ByVal Row As Integer) As Boolean
+        Dim Cell As Drawing.Rectangle = View.GetCellDisplayRectangle(View.Columns(Column).Index, Row, False)
+        Using Shot As New Drawing.Bitmap(View.Width, View.Height)
+            View.DrawToBitmap(Shot, New Drawing.Rectangle(0, 0, View.Width, View.Height))
+            Dim Back As Drawing.Color = Shot.GetPixel(Cell.Left + 1, Cell.Top + 1)
+            Return Enumerable.Range(Cell.Left + 2, Cell.Width - 4).Any(Function(X) Enumerable.Range(Cell.Top + 2, Cell.Height - 4).Any(Function(Y) Shot.GetPixel(X, Y) <> Back))
+        End Using
+    End Function
+
     Private Shared Function Totals(ByVal Main As frmMAIN) As String
         Return Main.lblTotal.Text & ", " & Main.lblVisible.Text & ", " & Main.lblSelected.Text
     End Function
@@ -279,6 +289,8 @@ Public Class ListTests
             Assert.Equal(Size + 1, Main.cmdArtistSearchOnly.Appearance.FontData.SizeInPoints)
             Assert.Equal(Size * 1.5F, Main.txtSearch.Font.SizeInPoints)
             Assert.Equal({Item}, Sizes.Where(Function(S) S.Checked))
+            Assert.True(DrawsText(ListView(Main), "FileName", -1), Size & " pt header")
+            Assert.True(DrawsText(ListView(Main), "FileName", 0), Size & " pt row")
         Next
 
         ListView(Main).Columns("Artist").Width = 321

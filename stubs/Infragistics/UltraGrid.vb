@@ -473,7 +473,9 @@ Namespace Infragistics.Win.UltraWinGrid
             View.ColumnHeadersDefaultCellStyle.Font = o.HeaderAppearance.FontData.Apply(Font)
             View.ColumnHeadersDefaultCellStyle.Alignment = CType(o.HeaderAppearance.TextAlign(1), DataGridViewContentAlignment)
             View.ColumnHeadersHeight = View.ColumnHeadersDefaultCellStyle.Font.Height + 8
-            Dim rowHeight = View.DefaultCellStyle.Font.Height + 4
+            ' Mono's DataGridView draws a cell's text only if a whole line fits inside the cell's
+            ' borders, and a line can be a pixel taller than Font.Height: size by the measured line.
+            Dim rowHeight = TextRenderer.MeasureText("Ag", View.DefaultCellStyle.Font).Height + 4
             If View.RowTemplate.Height <> rowHeight Then
                 ' Rows already made keep their height: make them anew.
                 View.RowTemplate.Height = rowHeight
