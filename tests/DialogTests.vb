@@ -184,15 +184,27 @@ Public Class DialogTests
 
     <Fact>
     Public Sub HelpAndTheWebPageButton_OpenTheHelpFileBesideTheProgram_AndThePage()
-        Dim Main As frmMAIN = TestSupport.OpenMain()
-        Main.cmdHelp.PerformClick()
-        Opened(1)
-        Main.menuiCroons.PerformClick()
-        Dim Links() As String = Opened(2)
-        TestSupport.CloseMain()
-
-        ' Under the test host the program's folder is the SDK's test host folder.
-        Assert.Equal(Application.StartupPath & "\help\index.htm", Links(0))
+        ' Under the test host the program's folder is the SDK's test host folder: the help file is
+        ' put there for the test, as it stands beside the program when built.
+        Dim Help As String = Path.Combine(Application.StartupPath, "help", "index.htm")
+        Dim Placed As Boolean = Not Directory.Exists(Path.GetDirectoryName(Help))
+        If Placed Then
+            Directory.CreateDirectory(Path.GetDirectoryName(Help))
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "help", "index.htm"), Help)
+        End If
+        Dim Links() As String
+        Try
+            Dim Main As frmMAIN = TestSupport.OpenMain()
+            Main.cmdHelp.PerformClick()
+            Opened(1)
+            Main.menuiCroons.PerformClick()
+            Links = Opened(2)
+            TestSupport.CloseMain()
+            Assert.Equal(Help, Links(0))
+            Assert.True(TestSupport.ExistsAsWritten(Links(0)), Links(0))
+        Finally
+            If Placed Then Directory.Delete(Path.GetDirectoryName(Help), True)
+        End Try
         Assert.Equal("http://www.rensaTia.com", Links(1))
     End Sub
 

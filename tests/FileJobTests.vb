@@ -487,7 +487,9 @@ Public Class FileJobTests
         Assert.True(File.Exists(Staged), Staged)
         Assert.Null(Raised)
         TestSupport.WaitFor(Function() File.Exists(Path.Combine(Dir, "Opened.txt")) AndAlso File.ReadAllText(Path.Combine(Dir, "Opened.txt")).Contains(Path.GetFileName(Staged)))
-        Assert.Equal(Path.GetFullPath(Staged), Path.GetFullPath(File.ReadAllLines(Path.Combine(Dir, "Opened.txt")).Last()))
+        Dim Handed As String = File.ReadAllLines(Path.Combine(Dir, "Opened.txt")).Last()
+        Assert.Equal(Staged, Handed)
+        Assert.True(TestSupport.ExistsAsWritten(Handed), Handed)
     End Sub
 
     ''' <summary>Answers the Convert/Export dialog.</summary>

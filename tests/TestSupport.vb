@@ -147,6 +147,17 @@ Friend Module TestSupport
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Whether this machine has a file by that very name: asked of `test -e`, as the desktop's opener
+    ''' would look, since under MONO_IOMAP the test's own File.Exists would take backslashes for slashes.
+    ''' </summary>
+    Friend Function ExistsAsWritten(ByVal FilePath As String) As Boolean
+        Using Test As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("test", "-e """ & FilePath & """") With {.UseShellExecute = False})
+            Test.WaitForExit()
+            Return Test.ExitCode = 0
+        End Using
+    End Function
+
     ''' <summary>A few MPEG frames: enough of an MP3 for the tag library.</summary>
     Friend Sub MakeMp3(ByVal FilePath As String)
         Dim Bytes(418 * 5 - 1) As Byte
