@@ -66,7 +66,7 @@ Partial Class frmBadFiles
         Me.SaveFileDialog1.DefaultExt = "txt"
         Me.SaveFileDialog1.FileName = "Bad Files List"
         Me.SaveFileDialog1.Filter = "Text Files|*.txt"
-        Me.SaveFileDialog1.InitialDirectory = "\Desktop"
+        Me.SaveFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         '
         'cmdSave
         '

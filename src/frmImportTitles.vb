@@ -85,8 +85,9 @@ Public Class frmImportTitles
                     End If
                 Next
                 ' The path may match anywhere in FullPath, so any listed file whose path contains
-                ' the folder counts as overlap.
-                SearchString = "FullPath LIKE '%" & EscapedPath.ToString() & "%'"
+                ' the folder and a separator after it ("\", or "/" where Mono names the folder)
+                ' counts as overlap; a sibling such as "C:\K\Rock Classics" is none for "C:\K\Rock".
+                SearchString = "FullPath LIKE '%" & EscapedPath.ToString() & "\%' OR FullPath LIKE '%" & EscapedPath.ToString() & "/%'"
 
                 Dim dv As New DataView(dtFiles, SearchString, "", DataViewRowState.CurrentRows)
                 If dv.Count > 0 Then

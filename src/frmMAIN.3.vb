@@ -140,8 +140,14 @@ Partial Public Class frmMAIN
                 lbl2.Refresh()
                 ProgressBar1.Value = 0
                 ' The maximum counts both files and subfolders, but Value only advances for files,
-                ' so the bar stops short in folders that have subfolders.
-                ProgressBar1.Maximum = diWalkDir.GetFileSystemInfos.Length
+                ' so the bar stops short in folders that have subfolders. A folder whose listing
+                ' can't be read is reported with the bad files and skipped.
+                Try
+                    ProgressBar1.Maximum = diWalkDir.GetFileSystemInfos.Length
+                Catch
+                    AddBadFile("Error reading folder", diWalkDir.FullName)
+                    GoTo SkipThisFolder
+                End Try
                 panelProgress.Show()
                 panelProgress.Refresh()
                 Application.DoEvents()
@@ -316,6 +322,7 @@ Partial Public Class frmMAIN
 SkipThisFile:
                     End If
                 Next diWalkFile
+SkipThisFolder:
                 ' Drops the folder just scanned from the head of the queue; the loop ends once no
                 ' queued folders remain.
                 colFileFolders.Remove(1)

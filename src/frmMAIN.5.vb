@@ -886,10 +886,11 @@ FolderPrompt:
                         If bTrimFirst = True Then
                             ' bTrimFirst removes iTrimNumCharacters from the start, otherwise from
                             ' the end. Example: "01 Hello" with 3 becomes Mid(…, 4, 5), "Hello".
-                            ' The result is trimmed afterwards.
-                            S = Mid(S, iTrimNumCharacters + 1, Len(S) - iTrimNumCharacters)
+                            ' The result is trimmed afterwards. Cutting more characters than the
+                            ' field holds leaves it empty.
+                            S = Mid(S, iTrimNumCharacters + 1, Math.Max(0, Len(S) - iTrimNumCharacters))
                         Else
-                            S = Mid(S, 1, Len(S) - iTrimNumCharacters)
+                            S = Mid(S, 1, Math.Max(0, Len(S) - iTrimNumCharacters))
                         End If
 
                         S = Trim(S)

@@ -170,7 +170,14 @@ Partial Public Class frmMAIN
                     sNewPath2 = sNewPath
                     Mid(sNewPath2, Len(sNewPath2) - 2, 3) = "cdg"
 
-                    FileSystem.Rename(S2, sNewPath2)
+                    Try
+                        FileSystem.Rename(S2, sNewPath2)
+                    Catch
+                        ' The mp3 gets its old name back, so the pair stays together under the
+                        ' working path.
+                        FileSystem.Rename(sNewPath, sFilePath)
+                        Throw
+                    End Try
                 Case FileTypes.MP3GZIP
 
                     ' Zip archives go through RenameZipFile with the bare new name. A False result
@@ -308,6 +315,9 @@ Renamed:
                                         File.Delete(FilesToZip(0))
                                         File.Delete(FilesToZip(1))
                                     End If
+                                Else
+                                    sError = "Error creating zip file"
+                                    Return False
                                 End If
 
                                 sFilePath = NewFileName
@@ -402,8 +412,8 @@ Renamed:
 
     ''' <summary>
     ''' Puts a playable copy of the first selected song into PlayPath and returns the path of its
-    ''' audio file. It returns an empty string only when unzipping fails. The source file is copied
-    ''' or extracted and never moved.
+    ''' audio file. It returns an empty string when unzipping, moving or copying fails. The source
+    ''' file is copied or extracted and never moved.
     ''' </summary>
     Private Function AddToPlayFolder(Optional ByVal SingerName As String = "") As String
         GetRowValues(0, True)
@@ -445,6 +455,8 @@ Renamed:
                     Try
                         File.Move(UnZipPath & "\" & ri.Name, PlayPath & "\" & sPlayFileName & ri.Extension)
                     Catch ex As Exception
+                        MsgBox("Problem moving file to the play folder.", MsgBoxStyle.Exclamation, "Play Aborted")
+                        Return ""
                     End Try
                     ' The audio file's extension is kept so that the returned path names the mp3
                     ' or wma rather than the cdg.
@@ -463,19 +475,19 @@ Renamed:
                 File.Copy(sFilePath, PlayPath & "\" & sPlayFileName & sFileEXT, True)
                 If FileType = FileTypes.MP3G Then
                     Dim sCDGPath As String = sFilePath
-                    ' Here the last four characters ".mp3" are replaced with ".cdg". Copy errors
-                    ' are swallowed, so the returned path may name a file that was not created.
+                    ' Here the last four characters ".mp3" are replaced with ".cdg".
                     Mid(sCDGPath, Len(sCDGPath) - 3, 4) = ".cdg"
                     File.Copy(sCDGPath, PlayPath & "\" & sPlayFileName & ".cdg", True)
                 End If
             Catch ex As Exception
+                MsgBox("Problem copying file to the play folder.", MsgBoxStyle.Exclamation, "Play Aborted")
+                Return ""
             End Try
         End If
 
         sResults = PlayPath & "\" & sPlayFileName & sFileEXT
-        ' This comparison is case-sensitive, so an extracted ".MP3" keeps its tags. Title and
-        ' artist are blanked only on the singer-named copy, never on the library file.
-        If sFileEXT = ".mp3" And SingerName <> "" Then
+        ' Title and artist are blanked only on the singer-named copy, never on the library file.
+        If LCase(sFileEXT) = ".mp3" And SingerName <> "" Then
             Dim myTitle As New UltraID3()
             myTitle.Read(sResults)
             myTitle.ID3v1Tag.WriteFlag = True
@@ -648,8 +660,8 @@ Renamed:
                 Application.DoEvents()
                 Try
                     ' AllDialogs shows the system file dialogs, including overwrite prompts. With
-                    ' DoNothing, cancelling raises no exception.
-                    My.Computer.FileSystem.MoveFile(ABadFile.Path, sMoveBadFilesPath & "\" & ABadFile.Name, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.DoNothing)
+                    ' ThrowException, cancelling raises an exception, so a cancelled move is not counted.
+                    My.Computer.FileSystem.MoveFile(ABadFile.Path, sMoveBadFilesPath & "\" & ABadFile.Name, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.ThrowException)
                 Catch ex As Exception
                     ' A failed move is taken off the count, so the final message reports only the
                     ' files that moved.

@@ -33,8 +33,8 @@ Partial Public Class frmMAIN
 
 
         ' Maximum is the last row index, so the bar is full when the loop sets Value to its final
-        ' X. With 100 rows it runs from 0 to 99.
-        ProgressBar1.Maximum = ugTitles.Rows.Count - 1
+        ' X. With 100 rows it runs from 0 to 99; with none it stays 0.
+        ProgressBar1.Maximum = Math.Max(0, ugTitles.Rows.Count - 1)
         lblMessage.Text = "Sorting List..."
         lbl2.Text = ""
         panelProgress.Refresh()

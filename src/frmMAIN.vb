@@ -137,7 +137,7 @@ Partial Public Class frmMAIN
     End Sub
     ''' <summary>
     ''' Saves the song list and then the layout. Settings are saved even if writing the list fails,
-    ''' because any exception is caught and ignored.
+    ''' because any exception is caught and shown.
     ''' </summary>
     Private Sub frmMAIN_FormClosing(ByVal sender As Object, _
                 ByVal e As FormClosingEventArgs) Handles Me.FormClosing
@@ -154,18 +154,22 @@ Partial Public Class frmMAIN
             Application.DoEvents()
 
             Try
-                ' The old file is deleted before WriteXml recreates it at the same path.
+                ' The list is written beside the old file first, and the old file is deleted and
+                ' replaced only once the new one is complete.
+                dtFiles.WriteXml(ListXMLPath & ".new")
+
                 If File.Exists(ListXMLPath) Then
                     Kill(ListXMLPath)
                 End If
 
                 Application.DoEvents()
 
-                dtFiles.WriteXml(ListXMLPath)
+                Rename(ListXMLPath & ".new", ListXMLPath)
 
                 panelProgress.Hide()
 
             Catch ex As Exception
+                MsgBox("The list could not be saved." & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Saving List")
             End Try
         End If
 

@@ -25,10 +25,10 @@ Module modZip
             Dim FSI As FileSystemItem
 
             For Each FSI In z.GetItems(True)
-                If FSI.Attributes <> FileAttributes.Directory Then
+                If (FSI.Attributes And FileAttributes.Directory) <> FileAttributes.Directory Then
                     'CHECK FOR DUPLICATE EXTENSIONS
 
-                    sExt = LCase(Mid(FSI.Name, FSI.Name.Length - 3))       'GRAB ONLY THE EXTENSION
+                    sExt = LCase(Right(FSI.Name, 4))       'GRAB ONLY THE EXTENSION
                     ' sExt holds the last four characters, so "a.mp3" gives ".mp3". sFExts
                     ' collects these space-separated, and a later "b.MP3" is found by InStr and
                     ' reported as a duplicate.
@@ -43,7 +43,7 @@ Module modZip
                         sFExts = sFExts & sExt & " "
                     End If
 
-                    If LCase(Mid(FSI.Name, FSI.Name.Length - 3)) = ".cdg" Then bHasCDG = True
+                    If LCase(Right(FSI.Name, 4)) = ".cdg" Then bHasCDG = True
 
                     ' Each of the three timestamps is checked only when the entry has it.
                     If FSI.HasCreationDateTime AndAlso FSI.CreationDateTime < New DateTime(1985, 1, 1) Then
@@ -91,7 +91,10 @@ Module modZip
 
                     ' CreateZipFile deletes the original archive first, then writes the two files
                     ' to the same path; a slot left empty is left out.
-                    CreateZipFile(ZipFilePath, True, sPArray.Where(Function(P) P IsNot Nothing).ToArray())
+                    If Not CreateZipFile(ZipFilePath, True, sPArray.Where(Function(P) P IsNot Nothing).ToArray()) Then
+                        errCnt = errCnt + 1
+                        S = S & "Error #" & errCnt.ToString & " - Zip failed to rezip for timestamp error fix." & vbCrLf
+                    End If
                 Else
                     errCnt = errCnt + 1
                     S = S & "Error #" & errCnt.ToString & " - Zip failed to unzip for timestamp error fix." & vbCrLf
@@ -107,8 +110,8 @@ Module modZip
     End Function
 
     ''' <summary>
-    ''' Empties UnZipPath, then extracts the whole archive into it, and returns False if the archive
-    ''' is missing or extraction throws. Read-only flags are cleared before the delete and again
+    ''' Empties UnZipPath, then extracts the whole archive into it, and returns False if UnZipPath
+    ''' can't be emptied, the archive is missing or extraction throws. Read-only flags are cleared before the delete and again
     ''' after extracting, so the next clear can delete these files.
     ''' </summary>
     Friend Function UnZipFile(ByVal ZipFilePath As String) As Boolean
@@ -121,7 +124,7 @@ Module modZip
         Next
 
         If DI.GetFiles.GetLength(0) > 0 Then
-            Try : Kill(UnZipPath & "\*.*") : Catch ex As Exception : End Try
+            Try : Kill(UnZipPath & "\*.*") : Catch ex As Exception : Return False : End Try
         End If
 
         FI = New FileInfo(ZipFilePath)  'IF ZIP FILE IS NOt FOund exit

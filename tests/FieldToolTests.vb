@@ -322,7 +322,7 @@ Public Class FieldToolTests
 
     <Fact>
     Public Sub Trim_CutsTheNumberOfCharactersFromTheStartOrTheEnd()
-        Import("SC1-01 - Abba - 01 Waterloo.kar", "SC1-02 - Abba - 02 Sos.kar")
+        Import("SC1-01 - Abba - 01 Waterloo.kar", "SC1-02 - Abba - 02 Sos.kar", "S - Abba - 01 Gold.kar")
 
         Pick()
         Run(Main.cmTrim, Sub(F)
@@ -332,7 +332,8 @@ Public Class FieldToolTests
                                  .cmdOK.PerformClick()
                              End With
                          End Sub)
-        Pick("SC1-02 - Abba - Sos")
+        ' A DiscID shorter than the count is left empty.
+        Pick("SC1-02 - Abba - Sos", "S - Abba - Gold")
         Run(Main.cmTrim, Sub(F)
                              With DirectCast(F, frmTrim)
                                  .ddlField.SelectedIndex = 2
@@ -342,7 +343,7 @@ Public Class FieldToolTests
                              End With
                          End Sub)
 
-        Assert.Equal({"SC1 - Abba - Sos.kar", "SC1-01 - Abba - Waterloo.kar"}, Files())
+        Assert.Equal({" - Abba - Gold.kar", "SC1 - Abba - Sos.kar", "SC1-01 - Abba - Waterloo.kar"}, Files())
     End Sub
 
     <Fact>
@@ -394,7 +395,8 @@ Public Class FieldToolTests
 
     <Fact>
     Public Sub Edit_ByDoubleClickOrEnter_RenamesTheFileAndItsCdg_WritingTheTagsOnlyWhenSetTo()
-        Import("SC100-05 - Abba - Waterloo.mp3", "SC100-05 - Abba - Waterloo.cdg", "SC100-06 - Abba - Sos.mp3")
+        Import("SC100-05 - Abba - Waterloo.mp3", "SC100-05 - Abba - Waterloo.cdg", "SC100-06 - Abba - Sos.mp3",
+               "SC100-07 - Abba - Fernando.mp3", "SC100-07 - Abba - Fernando.cdg", "SC100-07 - Abba - Fernando (Live).cdg")
         GARRONO.My.MySettings.Default.AutoWriteMP3IDTags = True
 
         TestSupport.Answer(Editing(Title:="Waterloo (Live)"))
@@ -403,11 +405,17 @@ Public Class FieldToolTests
         Pick("SC100-06 - Abba - Sos")
         TestSupport.Answer(Editing(Artist:="ABBA"))
         Press(Keys.Enter)
+        ' A cdg already has the new name: the pair keeps its old name, both halves.
+        Pick("SC100-07 - Abba - Fernando")
+        TestSupport.Answer(Editing(Title:="Fernando (Live)"), TestSupport.Pressing("OK"))
+        Press(Keys.Enter)
 
-        Assert.Equal({"SC100-05 - Abba - Waterloo (Live).cdg", "SC100-05 - Abba - Waterloo (Live).mp3", "SC100-06 - ABBA - Sos.mp3"}, Files())
+        Assert.Equal({"SC100-05 - Abba - Waterloo (Live).cdg", "SC100-05 - Abba - Waterloo (Live).mp3", "SC100-06 - ABBA - Sos.mp3",
+                      "SC100-07 - Abba - Fernando (Live).cdg", "SC100-07 - Abba - Fernando.cdg", "SC100-07 - Abba - Fernando.mp3"}, Files())
         Assert.Equal("Waterloo (Live)|Abba|SC100|5", Tag("SC100-05 - Abba - Waterloo (Live).mp3"))
         Assert.Equal("", Tag("SC100-06 - ABBA - Sos.mp3"))
-        Assert.Equal(2, TestSupport.Shown.Where(Function(S) S = "Edit File").Count())
+        Assert.Equal(3, TestSupport.Shown.Where(Function(S) S = "Edit File").Count())
+        Assert.StartsWith("File Access Problem: There was a problem renaming the file.", TestSupport.Shown.Last())
     End Sub
 
     <Fact>

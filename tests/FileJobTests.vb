@@ -43,14 +43,22 @@ Public Class FileJobTests
 
     <Fact>
     Public Sub Play_FromTheMenu_CopiesThePairIntoTempPlay_AndHandsTheMp3On()
-        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"))
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Mp3("SC100-07 - Abba - Fernando"))
         SelectRows(Main, "SC100-05 - Abba - Waterloo")
 
         Dim Handed As Exception = HandOff(Sub() Run(Main, Main.cmPlay))
 
         Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3"}, Names(modMain.PlayPath))
         AssertHandedOn(Handed, Path.Combine(modMain.PlayPath, "SC100-05 - Abba - Waterloo.mp3"))
-        Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3"}, Names(Songs))
+        Assert.Equal({"SC100-05 - Abba - Waterloo.cdg", "SC100-05 - Abba - Waterloo.mp3", "SC100-07 - Abba - Fernando.mp3"}, Names(Songs))
+
+        ' A song whose file is gone can't be copied, and nothing is handed on.
+        File.Delete(Path.Combine(Songs, "SC100-07 - Abba - Fernando.mp3"))
+        SelectRows(Main, "SC100-07 - Abba - Fernando")
+        TestSupport.Answer(TestSupport.Pressing("OK"))
+        Run(Main, Main.cmPlay)
+        Assert.Equal("Play Aborted: Problem copying file to the play folder.", TestSupport.Shown.Last())
+        Assert.Single(File.ReadAllLines(Path.Combine(Dir, "Opened.txt")))
         TestSupport.CloseMain()
     End Sub
 
@@ -157,19 +165,23 @@ Public Class FileJobTests
 
     <Fact>
     Public Sub Convert_InPlace_TurnsAZipIntoAPair_AndAPairIntoAZip_InTheChosenTitleFormat()
-        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Zip("SC100-06 - Abba - Mamma Mia", "track"))
+        Dim Main As frmMAIN = ImportSongs(Pair("SC100-05 - Abba - Waterloo"), Zip("SC100-06 - Abba - Mamma Mia", "track"), Pair("SC100-07 - Abba - Fernando"))
+        ' A folder in the way of its zip: that pair can't be zipped.
+        Directory.CreateDirectory(Path.Combine(Songs, "SC100-07 - Fernando - Abba.zip"))
         SelectRows(Main, "SC100-06 - Abba - Mamma Mia")
         TestSupport.Answer(ExportDialog(False, "", TitleFormats.MP3G_Standard, FileTypes.MP3G, False))
         Run(Main, Main.cmExportConvert)
-        SelectRows(Main, "SC100-05 - Abba - Waterloo")
-        TestSupport.Answer(ExportDialog(False, "", TitleFormats.MP3G_DTA, FileTypes.MP3GZIP, False))
+        SelectRows(Main, "SC100-05 - Abba - Waterloo", "SC100-07 - Abba - Fernando")
+        TestSupport.Answer(ExportDialog(False, "", TitleFormats.MP3G_DTA, FileTypes.MP3GZIP, False), TestSupport.Pressing("No"))
         Run(Main, Main.cmExportConvert)
 
-        Assert.Equal({"SC100-05 - Waterloo - Abba.zip", "SC100-06 - Abba - Mamma Mia.cdg", "SC100-06 - Abba - Mamma Mia.mp3"}, Names(Songs))
+        Assert.Equal({"SC100-05 - Waterloo - Abba.zip", "SC100-06 - Abba - Mamma Mia.cdg", "SC100-06 - Abba - Mamma Mia.mp3", "SC100-07 - Fernando - Abba.cdg", "SC100-07 - Fernando - Abba.mp3"}, Names(Songs))
         Assert.Equal({"SC100-05 - Waterloo - Abba.cdg", "SC100-05 - Waterloo - Abba.mp3"}, Entries(Path.Combine(Songs, "SC100-05 - Waterloo - Abba.zip")))
-        Assert.Equal({"SC100-05 - Waterloo - Abba|MP3+G Zip|D - T - A", "SC100-06 - Abba - Mamma Mia|MP3+G|Standard"},
+        Assert.Equal({"SC100-05 - Waterloo - Abba|MP3+G Zip|D - T - A", "SC100-06 - Abba - Mamma Mia|MP3+G|Standard", "SC100-07 - Fernando - Abba|MP3+G|D - T - A"},
                      RowValues(Main, "FileName", "FileType", "TitleFormat"))
-        Assert.Equal({"Open Folder / Auto-Correct", "Convert/Export", "Convert/Export"}, TestSupport.Shown)
+        Assert.Equal({"Open Folder / Auto-Correct", "Convert/Export", "Convert/Export"}, TestSupport.Shown.Take(3))
+        Assert.StartsWith("Error(s) Encountered: There were problems encountered with 2 file(s).", TestSupport.Shown(3))
+        Assert.Equal({"Error creating zip file", "CDG file of the matching MP3"}, modMain.colBadFiles.Cast(Of modMain.BadFile).Select(Function(B) B.ErrorMessage))
         TestSupport.CloseMain()
     End Sub
 

@@ -83,9 +83,11 @@ Public Class ImportTests
         Dim Folder As String = MakeFolder(Dir, "Songs", "SC01 - Abba - Waterloo.mp3", "SC01 - Abba - Waterloo.cdg", "SC02 - Queen - Bohemian Rhapsody.mp3",
                                           "notes.txt", "Sub/SC04 - Cher - Believe.avi", "Sub/Deeper/SC05 - Sting - Desert Rose.wma", "Sub/Deeper/cover.jpg")
         MakeZip(Path.Combine(Folder, "SC03 - Toto - Africa.zip"), Now, "SC03 - Toto - Africa.mp3", "SC03 - Toto - Africa.cdg")
+        ' A folder whose listing can't be read: a backslash in its name, which MONO_IOMAP takes for a separator.
+        Diagnostics.Process.Start("mkdir", """" & Folder & "/Sub/Live\Takes""").WaitForExit()
         Dim Main As frmMAIN = TestSupport.OpenMain()
 
-        Import(Main, Folder, TitleFormats.MP3G_Standard)
+        Import(Main, Folder, TitleFormats.MP3G_Standard, After:={Pressing("No")})
 
         Assert.Equal({"SC01 - Abba - Waterloo | SC01 | Abba | Waterloo | MP3+G | False",
                       "SC02 - Queen - Bohemian Rhapsody | SC02 | Queen | Bohemian Rhapsody | MP3 Audio | False",
@@ -96,7 +98,8 @@ Public Class ImportTests
         Assert.Equal("Total: 5", Main.lblTotal.Text)
         Assert.Equal("Visible: 5", Main.lblVisible.Text)
         Assert.True(Main.ugTitles.DisplayLayout.Bands(0).Columns("CP").Hidden)
-        Assert.Equal({"Open Folder / Auto-Correct"}, TestSupport.Shown)
+        Assert.Equal("Error reading folder: " & Folder & "/Sub/Live\Takes", String.Join(", ", modMain.colBadFiles.Cast(Of modMain.BadFile).Select(Function(B) B.ErrorMessage & ": " & B.Path)))
+        Assert.Contains("1 files failed processing and were not imported.", TestSupport.Shown.Last())
         ' The dialog closed without leaving the main window disabled.
         Assert.True(Main.Enabled)
         TestSupport.CloseMain()
