@@ -111,8 +111,8 @@ Module modZip
 
     ''' <summary>
     ''' Empties UnZipPath, then extracts the whole archive into it, and returns False if UnZipPath
-    ''' can't be emptied, the archive is missing or extraction throws. Read-only flags are cleared before the delete and again
-    ''' after extracting, so the next clear can delete these files.
+    ''' can't be emptied, the archive is missing or extraction throws. Read-only flags are cleared
+    ''' before the delete and again after extracting, so the next clear can delete these files.
     ''' </summary>
     Friend Function UnZipFile(ByVal ZipFilePath As String) As Boolean
         Dim FI As FileInfo
