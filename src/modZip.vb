@@ -43,7 +43,7 @@ Module modZip
                         sFExts = sFExts & sExt & " "
                     End If
 
-                    If LCase(Right(FSI.Name, 4)) = ".cdg" Then bHasCDG = True
+                    If sExt = ".cdg" Then bHasCDG = True
 
                     ' Each of the three timestamps is checked only when the entry has it.
                     If FSI.HasCreationDateTime AndAlso FSI.CreationDateTime < New DateTime(1985, 1, 1) Then
