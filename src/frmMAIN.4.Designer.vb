@@ -1,4 +1,0 @@
-Partial Class frmMAIN
-    Inherits System.Windows.Forms.Form
-
-End Class
