@@ -14,7 +14,6 @@ Imports Infragistics.Shared
 ''' copies the selections back.
 ''' </summary>
 Public Class frmFieldSplitter
-    Inherits System.Windows.Forms.Form
 
     Private Sub frmFieldSplitter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 

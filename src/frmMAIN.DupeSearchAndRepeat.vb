@@ -1,5 +1,4 @@
 Partial Public Class frmMAIN
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Marks every grid row's VisFlag True when it matches a neighbouring row and False otherwise,

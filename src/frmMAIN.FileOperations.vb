@@ -2,7 +2,6 @@ Imports HundredMilesSoftware.UltraID3Lib
 Imports System.IO
 
 Partial Public Class frmMAIN
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Changes the string in place through ByRef. It raises the first character and any letter that

@@ -5,7 +5,6 @@ Imports Infragistics.Win
 Imports Infragistics.Win.UltraWinGrid
 
 Partial Public Class frmMAIN
-	Inherits System.Windows.Forms.Form
 
 #Region " Constants / Variables "
 

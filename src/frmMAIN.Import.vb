@@ -16,8 +16,6 @@ Imports UltraId3Lib
 
 Partial Public Class frmMAIN
 
-    Inherits System.Windows.Forms.Form
-
 
 #Region " MAIN PROCEDURES "
 

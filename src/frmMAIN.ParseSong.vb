@@ -4,7 +4,6 @@ Imports System.Security.Cryptography
 Imports Infragistics.Win
 
 Partial Public Class frmMAIN
-    Inherits System.Windows.Forms.Form
 
 #Region "  Fields  "
 

@@ -7,7 +7,6 @@ Imports System.IO
 Imports Infragistics.Win.UltraWinEditors
 
 Partial Public Class frmMAIN
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Each selected grid row is processed against Selected.Rows(0): at the end of every pass that

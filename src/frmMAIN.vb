@@ -13,7 +13,6 @@ Imports UltraID3Lib
 #End Region 'Imports
 
 Partial Public Class frmMAIN
-    Inherits System.Windows.Forms.Form
 
 #Region " Form Handles "
 
