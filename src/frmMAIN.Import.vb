@@ -11,7 +11,7 @@ Imports Xceed.Zip
 
 Imports Microsoft.Win32
 
-Imports UltraId3Lib
+Imports HundredMilesSoftware.UltraID3Lib
 
 
 Partial Public Class frmMAIN

@@ -8,7 +8,7 @@ Imports Xceed.Zip
 Imports Xceed.FileSystem
 Imports Infragistics.Win.UltraWinGrid
 
-Imports UltraID3Lib
+Imports HundredMilesSoftware.UltraID3Lib
 
 #End Region 'Imports
 
