@@ -31,12 +31,12 @@ Public Class frmBadFiles
         Result = SaveFileDialog1.ShowDialog()
         ' Only Cancel or Abort skip the write; any other result saves the list.
         If Result = Windows.Forms.DialogResult.Cancel Or Result = Windows.Forms.DialogResult.Abort Then Exit Sub
-        Dim dlh As String
-        dlh = SaveFileDialog1.FileName
+        Dim SavePath As String
+        SavePath = SaveFileDialog1.FileName
 
         ' Output mode creates the file, or overwrites it if it already exists, and the displayed
         ' lines are written to it one per line.
-        FileOpen(1, dlh, OpenMode.Output, OpenAccess.Write)
+        FileOpen(1, SavePath, OpenMode.Output, OpenAccess.Write)
         Dim I As Integer
         For I = 0 To txtFiles.Lines.GetLength(0) - 1
             PrintLine(1, txtFiles.Lines(I))

@@ -27,7 +27,7 @@ Public Class frmReplace
         Me.Close()
     End Sub
 
-    Private Sub frmEditFile_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmReplace_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Enter Then cmdOK_Click(sender, e)
         If e.KeyCode = Keys.Escape Then cmdCancel_Click(sender, e)
     End Sub

@@ -36,7 +36,7 @@ Public Class frmSearchFilter
     ''' KeyPreview is on, so the form sees Enter and Escape before its controls do and maps them to
     ''' OK and Cancel.
     ''' </summary>
-    Private Sub frmEditFile_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmSearchFilter_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter Then
             cmdOK_Click(sender, e)
         End If

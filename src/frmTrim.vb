@@ -5,7 +5,7 @@
 ''' </summary>
 Public Class frmTrim
     
-    Private Sub frmSearchFilter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTrim_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Reset on every load so an earlier cancel does not carry over.
         Cancelled = False
