@@ -587,7 +587,6 @@ Partial Public Class frmMAIN
 	End Sub
 
 	Private Sub cmExportConvert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmExportConvert.Click
-		Dim EXFrm As New frmExport
 		My.Forms.frmExport.ShowDialog(Me)
 		' After the export dialog is confirmed, the stored Export setting chooses between
 		' exporting and converting the selected files.

@@ -94,8 +94,6 @@ Partial Public Class frmMAIN
     Private Sub frmMAIN_KeyDown(ByVal sender As Object, _
             ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
-        Dim intCount As Integer
-
         If e.KeyCode = Keys.F3 Then
 
             menuSearchFilter_Click(sender, e)
@@ -129,10 +127,6 @@ Partial Public Class frmMAIN
 
             e.Handled = True
         End If
-
-
-        intCount = ugTitles.Selected.Rows.Count
-
     End Sub
     ''' <summary>
     ''' Saves the song list and then the layout. Settings are saved even if writing the list fails,
