@@ -81,9 +81,9 @@ Public Class frmExport
 
     Private Function isValidateInPlaceConversionAllowed() As Boolean
         If rbConvert.Checked Then
-            ' Indexes 4 and 5 are "Artist - Title" and "Title - Artist" in the designer's list.
-            ' The function returns False whenever export mode is selected.
-            If ddlTitleFormat.SelectedIndex = 4 Or ddlTitleFormat.SelectedIndex = 5 Then
+            ' The two-field formats are "Artist - Title" and "Title - Artist". The function returns
+            ' False whenever export mode is selected.
+            If ddlTitleFormat.SelectedIndex = TitleFormats.MP3_AT Or ddlTitleFormat.SelectedIndex = TitleFormats.MP3_TA Then
                 MsgBox("In place conversion not allowed when converting to a two field format.  Choose to export to a new location first.", MsgBoxStyle.Critical, "Conversion conflict")
                 Return False
             End If

@@ -235,12 +235,12 @@ Partial Public Class frmMAIN
                         End Select
 
                         Try
-                            ' Bit value 1 is the read-only attribute; since it is known to be set,
-                            ' the Xor clears only that bit. Any failure to read or write the
-                            ' attributes logs the file and skips it.
-                            If (GetAttr(diWalkFile.FullName) And 1) = 1 Then
+                            ' Since the read-only bit is known to be set, the Xor clears only that
+                            ' bit. Any failure to read or write the attributes logs the file and
+                            ' skips it.
+                            If (GetAttr(diWalkFile.FullName) And FileAttribute.ReadOnly) = FileAttribute.ReadOnly Then
                                 ' Remove Read-Only Attribute
-                                SetAttr(diWalkFile.FullName, GetAttr(diWalkFile.FullName) Xor 1)
+                                SetAttr(diWalkFile.FullName, GetAttr(diWalkFile.FullName) Xor FileAttribute.ReadOnly)
                             End If
                         Catch
                             AddBadFile("Error accessing file attributes", diWalkFile.FullName)
