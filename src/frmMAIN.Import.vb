@@ -296,7 +296,7 @@ Partial Public Class frmMAIN
                         FRow.Artist = sArtist
                         FRow.Title = sTitle
                         FRow.FileType = FileTypeName(FileType)
-                        FRow.TitleFormat = TitleFormatName(CType(My.Settings.TitleFormat, TitleFormats))
+                        FRow.TitleFormat = TitleFormatName(My.Settings.TitleFormat)
 
                         ' Kilobytes, truncated: 5,000,000 bytes / 1024 = 4882.8, stored as 4882.
                         ' FileLen reads FullPath, so in rename mode it needs the new name to be

@@ -707,14 +707,14 @@ FolderPrompt:
                                     '****************************************************************************
                                     'moving the from the left and searching for character specified instances
                                     '****************************************************************************
-                                    If Mid(MovingFieldOutString, CInt(Y), CharTemp.Length) = CharTemp Then
+                                    If Mid(MovingFieldOutString, Y, CharTemp.Length) = CharTemp Then
                                         iTimes = iTimes + 1
                                     End If
                                 Else
                                     '****************************************************************************
                                     'right
                                     '****************************************************************************
-                                    If Mid(MovingFieldOutString, CInt(MovingFieldOutString.Length + 1 - Y), CharTemp.Length) = CharTemp Then
+                                    If Mid(MovingFieldOutString, MovingFieldOutString.Length + 1 - Y, CharTemp.Length) = CharTemp Then
                                         iTimes = iTimes + 1
                                     End If
                                 End If
@@ -727,10 +727,10 @@ FolderPrompt:
                                     'character specified instance found
                                     '****************************************************************************
                                     If FromTheLeftRight = 0 Then
-                                        FieldTemp = CInt(Y)
+                                        FieldTemp = Y
                                         Exit For
                                     Else
-                                        FieldTemp = CInt(MovingFieldOutString.Length + 1 - Y)
+                                        FieldTemp = MovingFieldOutString.Length + 1 - Y
                                         Exit For
                                     End If
                                 End If
