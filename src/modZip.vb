@@ -222,26 +222,26 @@ Module modZip
             Dim DotPos As Integer
             Dim FileExtension As String
 
-            For Each fsi In z.GetItems(True)
-                If fsi.Attributes <> FileAttributes.Directory Then
+            For Each FSI In z.GetItems(True)
+                If FSI.Attributes <> FileAttributes.Directory Then
                     ' Scans back to the last dot. With no dot the loop ends at 0, and a dot only
                     ' at position 1 also gives no extension, so ".hidden" is renamed to NewName
                     ' alone.
-                    For DotPos = fsi.Name.Length To 1 Step -1
-                        If Mid(fsi.Name, DotPos, 1) = "." Then Exit For
+                    For DotPos = FSI.Name.Length To 1 Step -1
+                        If Mid(FSI.Name, DotPos, 1) = "." Then Exit For
                     Next
-                    If DotPos > 1 Then FileExtension = LCase(Mid(fsi.Name, DotPos)) Else FileExtension = ""
+                    If DotPos > 1 Then FileExtension = LCase(Mid(FSI.Name, DotPos)) Else FileExtension = ""
                     ' For example, "track01.MP3" with NewName "Song" becomes "Song.mp3"; a name
                     ' that already matches is left untouched.
-                    If fsi.Name <> NewName & FileExtension Then
+                    If FSI.Name <> NewName & FileExtension Then
                         ' When the names differ only in letter case, the entry passes through a
                         ' name with "!" before the extension, so each step changes it to a
                         ' different name.
-                        If UCase(fsi.Name) = UCase(NewName & FileExtension) Then
-                            fsi.Name = NewName & "!" & FileExtension
-                            fsi.Name = NewName & FileExtension
+                        If UCase(FSI.Name) = UCase(NewName & FileExtension) Then
+                            FSI.Name = NewName & "!" & FileExtension
+                            FSI.Name = NewName & FileExtension
                         Else
-                            fsi.Name = NewName & FileExtension
+                            FSI.Name = NewName & FileExtension
                         End If
                     End If
                 End If
