@@ -141,8 +141,4 @@ Partial Class frmMAIN
     Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents menuiCroons As System.Windows.Forms.ToolStripButton
     Friend WithEvents cmShiftRight As System.Windows.Forms.ToolStripMenuItem
-
-    Friend MediaSearchString As String = ""
-    Friend X As Long
-    Friend Y As Long
 End Class

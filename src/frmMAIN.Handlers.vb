@@ -7,7 +7,9 @@ Imports Infragistics.Win.UltraWinGrid
 Partial Public Class frmMAIN
 
 #Region " Constants / Variables "
-
+	Friend MediaSearchString As String = ""
+	Friend X As Long
+	Friend Y As Long
 #End Region
 
 #Region " Sorting and Showing "
