@@ -112,10 +112,10 @@ Partial Public Class frmMAIN
             e.Handled = True
 
         End If
-    ' Escape clears in two steps. The first press empties a non-empty search box, which starts a
-    ' new search through its text-change handling. A press with the box already empty runs
-    ' DoMediaSearch to clear the selected rows.
-    If e.KeyCode = Keys.Escape Then
+        ' Escape clears in two steps. The first press empties a non-empty search box, which starts a
+        ' new search through its text-change handling. A press with the box already empty runs
+        ' DoMediaSearch to clear the selected rows.
+        If e.KeyCode = Keys.Escape Then
             If txtSearch.Text <> "" Then
                 ' If a Search is in ugTitles, Clear the TxtSearch Edit box
                 ' which will start the Search and refresh ugTitles and clear the Selected Rows 
