@@ -207,16 +207,16 @@ Renamed:
     ''' MP3 files get no album or track.
     ''' </summary>
     Private Sub WriteMP3IDTag(ByVal FileToTag As String)
-        Dim title As New UltraID3()
-        title.Read(FileToTag)
-        title.ID3v1Tag.WriteFlag = True
-        title.ID3v23Tag.WriteFlag = True
-        title.ID3v1Tag.Title = TrimTo30(sTitle)
-        title.ID3v1Tag.Artist = TrimTo30(sArtist)
-        title.ID3v23Tag.Title = sTitle
-        title.ID3v23Tag.Artist = sArtist
-        title.ID3v1Tag.Comments = ""
-        title.ID3v23Tag.Comments = ""
+        Dim ID3 As New UltraID3()
+        ID3.Read(FileToTag)
+        ID3.ID3v1Tag.WriteFlag = True
+        ID3.ID3v23Tag.WriteFlag = True
+        ID3.ID3v1Tag.Title = TrimTo30(sTitle)
+        ID3.ID3v1Tag.Artist = TrimTo30(sArtist)
+        ID3.ID3v23Tag.Title = sTitle
+        ID3.ID3v23Tag.Artist = sArtist
+        ID3.ID3v1Tag.Comments = ""
+        ID3.ID3v23Tag.Comments = ""
 
         If FileType <> FileTypes.MP3 Then
             ' A DiscID whose third-from-last character is "-" is split into album and track. For
@@ -224,20 +224,20 @@ Renamed:
             ' unhyphenated IDs are stored whole as the album.
             If sDiscID.Length > 3 Then
                 If Mid(sDiscID, sDiscID.Length - 2, 1) = "-" Then
-                    title.ID3v1Tag.SetTrackNum(Mid(sDiscID, sDiscID.Length - 1, 2))
-                    title.ID3v23Tag.SetTrackNum(Mid(sDiscID, sDiscID.Length - 1, 2))
-                    title.ID3v23Tag.Album = Mid(sDiscID, 1, sDiscID.Length - 3)
-                    title.ID3v1Tag.Album = Mid(sDiscID, 1, sDiscID.Length - 3)
+                    ID3.ID3v1Tag.SetTrackNum(Mid(sDiscID, sDiscID.Length - 1, 2))
+                    ID3.ID3v23Tag.SetTrackNum(Mid(sDiscID, sDiscID.Length - 1, 2))
+                    ID3.ID3v23Tag.Album = Mid(sDiscID, 1, sDiscID.Length - 3)
+                    ID3.ID3v1Tag.Album = Mid(sDiscID, 1, sDiscID.Length - 3)
                 Else
-                    title.ID3v23Tag.Album = sDiscID
-                    title.ID3v1Tag.Album = sDiscID
+                    ID3.ID3v23Tag.Album = sDiscID
+                    ID3.ID3v1Tag.Album = sDiscID
                 End If
             Else
-                title.ID3v23Tag.Album = sDiscID
-                title.ID3v1Tag.Album = sDiscID
+                ID3.ID3v23Tag.Album = sDiscID
+                ID3.ID3v1Tag.Album = sDiscID
             End If
         End If
-        title.Write()
+        ID3.Write()
     End Sub
 
     ''' <summary>
@@ -246,37 +246,37 @@ Renamed:
     ''' from the grid survive empty tags.
     ''' </summary>
     Private Sub ReadMP3IDTag(ByVal FileToRead As String)
-        Dim title As New UltraID3()
-        title.Read(FileToRead)
+        Dim ID3 As New UltraID3()
+        ID3.Read(FileToRead)
 
         If FileType = FileTypes.MP3G Or FileType = FileTypes.MP3 Then
-            If Trim(title.ID3v23Tag.Artist).Length > 0 Then
-                sArtist = title.ID3v23Tag.Artist
-            ElseIf Trim(title.ID3v1Tag.Artist).Length > 0 Then
-                sArtist = title.ID3v1Tag.Artist
+            If Trim(ID3.ID3v23Tag.Artist).Length > 0 Then
+                sArtist = ID3.ID3v23Tag.Artist
+            ElseIf Trim(ID3.ID3v1Tag.Artist).Length > 0 Then
+                sArtist = ID3.ID3v1Tag.Artist
             End If
 
-            If Trim(title.ID3v23Tag.Title).Length > 0 Then
-                sTitle = title.ID3v23Tag.Title
-            ElseIf Trim(title.ID3v1Tag.Title).Length > 0 Then
-                sTitle = title.ID3v1Tag.Title
+            If Trim(ID3.ID3v23Tag.Title).Length > 0 Then
+                sTitle = ID3.ID3v23Tag.Title
+            ElseIf Trim(ID3.ID3v1Tag.Title).Length > 0 Then
+                sTitle = ID3.ID3v1Tag.Title
             End If
 
-            If Trim(title.ID3v23Tag.Album).Length > 0 Then
-                sDiscID = title.ID3v23Tag.Album
-            ElseIf Trim(title.ID3v1Tag.Album).Length > 0 Then
-                sDiscID = title.ID3v1Tag.Album
+            If Trim(ID3.ID3v23Tag.Album).Length > 0 Then
+                sDiscID = ID3.ID3v23Tag.Album
+            ElseIf Trim(ID3.ID3v1Tag.Album).Length > 0 Then
+                sDiscID = ID3.ID3v1Tag.Album
             End If
         End If
 
         ' This reverses WriteMP3IDTag's split. Album "SC100" with track "5" becomes "SC100-05",
         ' and a two-character track is appended as it is.
         If FileType = FileTypes.MP3G And sDiscID.Length > 0 Then
-            If Trim(title.ID3v23Tag.TrackNum.Value).Length > 0 Then
-                If Trim(title.ID3v23Tag.TrackNum.Value).Length = 1 Then
-                    sDiscID = sDiscID & "-0" & Trim(title.ID3v23Tag.TrackNum.Value)
+            If Trim(ID3.ID3v23Tag.TrackNum.Value).Length > 0 Then
+                If Trim(ID3.ID3v23Tag.TrackNum.Value).Length = 1 Then
+                    sDiscID = sDiscID & "-0" & Trim(ID3.ID3v23Tag.TrackNum.Value)
                 Else
-                    sDiscID = sDiscID & "-" & Trim(title.ID3v23Tag.TrackNum.Value)
+                    sDiscID = sDiscID & "-" & Trim(ID3.ID3v23Tag.TrackNum.Value)
                 End If
             End If
         End If
@@ -487,15 +487,15 @@ Renamed:
         sResults = PlayPath & "\" & sPlayFileName & sFileEXT
         ' Title and artist are blanked only on the singer-named copy, never on the library file.
         If LCase(sFileEXT) = ".mp3" And SingerName <> "" Then
-            Dim myTitle As New UltraID3()
-            myTitle.Read(sResults)
-            myTitle.ID3v1Tag.WriteFlag = True
-            myTitle.ID3v23Tag.WriteFlag = True
-            myTitle.ID3v23Tag.Title = ""
-            myTitle.ID3v23Tag.Artist = ""
-            myTitle.ID3v1Tag.Title = ""
-            myTitle.ID3v1Tag.Artist = ""
-            myTitle.Write()
+            Dim ID3 As New UltraID3()
+            ID3.Read(sResults)
+            ID3.ID3v1Tag.WriteFlag = True
+            ID3.ID3v23Tag.WriteFlag = True
+            ID3.ID3v23Tag.Title = ""
+            ID3.ID3v23Tag.Artist = ""
+            ID3.ID3v1Tag.Title = ""
+            ID3.ID3v1Tag.Artist = ""
+            ID3.Write()
         End If
 
         Return sResults
