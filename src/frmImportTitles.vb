@@ -72,22 +72,11 @@ Public Class frmImportTitles
                 Me.Enabled = False
                 Application.DoEvents()
                 Dim SearchString As String
-                Dim EscapedPath As New System.Text.StringBuilder
-                ' LIKE wildcards are bracketed and quotes doubled, so "C:\K[1]\Bob's" becomes
-                ' "C:\K[[]1[]]\Bob''s".
-                For Each ch As Char In lblPath.Text
-                    If ch = "["c OrElse ch = "]"c OrElse ch = "*"c OrElse ch = "%"c Then
-                        EscapedPath.Append("[").Append(ch).Append("]")
-                    ElseIf ch = "'"c Then
-                        EscapedPath.Append("''")
-                    Else
-                        EscapedPath.Append(ch)
-                    End If
-                Next
+                Dim EscapedPath As String = EscapeLikeText(lblPath.Text)
                 ' The path may match anywhere in FullPath, so any listed file whose path contains
                 ' the folder and a separator after it ("\", or "/" where Mono names the folder)
                 ' counts as overlap; a sibling such as "C:\K\Rock Classics" is none for "C:\K\Rock".
-                SearchString = "FullPath LIKE '%" & EscapedPath.ToString() & "\%' OR FullPath LIKE '%" & EscapedPath.ToString() & "/%'"
+                SearchString = "FullPath LIKE '%" & EscapedPath & "\%' OR FullPath LIKE '%" & EscapedPath & "/%'"
 
                 Dim dv As New DataView(dtFiles, SearchString, "", DataViewRowState.CurrentRows)
                 If dv.Count > 0 Then

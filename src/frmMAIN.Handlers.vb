@@ -230,7 +230,7 @@ Partial Public Class frmMAIN
 			' literal as don''t, and LIKE's wildcards and brackets are bracketed so that "100%"
 			' looks for "100[%]"; splitting on single spaces means a double space gives an empty
 			' word and the pattern '%%'.
-			sStrings = Replace(System.Text.RegularExpressions.Regex.Replace(txtSearch.Text, "[\[\]*%]", "[$0]"), "'", "''").Split(CChar(" "))
+			sStrings = EscapeLikeText(txtSearch.Text).Split(CChar(" "))
 			' Each word becomes one clause; searching "abba gold" on Title and Artist gives (Title
 			' LIKE '%abba%' OR Artist LIKE '%abba%') AND (Title LIKE '%gold%' OR Artist LIKE
 			' '%gold%'), so every word must match in some chosen column.

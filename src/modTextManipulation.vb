@@ -172,6 +172,24 @@ SkipRevFirstTwo:
         Return SS
     End Function
 
+    ''' <summary>
+    ''' Makes text safe inside a quoted LIKE literal of a DataView filter: LIKE wildcards are
+    ''' bracketed and quotes doubled, so "C:\K[1]\Bob's" becomes "C:\K[[]1[]]\Bob''s".
+    ''' </summary>
+    Public Function EscapeLikeText(ByVal Text As String) As String
+        Dim Escaped As New System.Text.StringBuilder
+        For Each ch As Char In Text
+            If ch = "["c OrElse ch = "]"c OrElse ch = "*"c OrElse ch = "%"c Then
+                Escaped.Append("[").Append(ch).Append("]")
+            ElseIf ch = "'"c Then
+                Escaped.Append("''")
+            Else
+                Escaped.Append(ch)
+            End If
+        Next
+        Return Escaped.ToString()
+    End Function
+
     Public Function TrimTo30(ByVal S As String) As String
         If S.Length <= 30 Then Return S
         Return Mid(S, 1, 30)
